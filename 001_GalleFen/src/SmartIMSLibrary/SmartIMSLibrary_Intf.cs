@@ -1,0 +1,10 @@
+using System.Runtime.CompilerServices;
+using RemObjects.SDK;
+using RemObjects.SDK.Types;
+using Microsoft.VisualBasic;
+using RemObjects.DataAbstract;
+using RemObjects.DataAbstract.Server;
+
+namespace GalleFen.SmartIMSLibrary
+{
+}

@@ -1,0 +1,9 @@
+Partial Class masterDataSet
+End Class
+
+Partial Class masterDataSet
+    Partial Class ScheduleTimeDataTable
+
+    End Class
+
+End Class
