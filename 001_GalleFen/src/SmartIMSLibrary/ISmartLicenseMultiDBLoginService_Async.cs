@@ -14,5 +14,6 @@ namespace GalleFen.SmartIMSLibrary
     {
         IAsyncResult BeginGetConnectionString(string aConnectionName, AsyncCallback __Callback, Object __UserData);
         string EndGetConnectionString(System.IAsyncResult __AsyncResult);
+        System.Threading.Tasks.Task<string> GetConnectionStringAsync(string aConnectionName);
     }
 }

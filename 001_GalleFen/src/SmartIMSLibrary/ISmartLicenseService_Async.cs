@@ -50,5 +50,18 @@ namespace GalleFen.SmartIMSLibrary
 
     IAsyncResult BeginLicenseFileEncrypt(String SerialKey, AsyncCallback __Callback, Object __UserData);
     bool EndLicenseFileEncrypt(System.IAsyncResult __AsyncResult, ref string FileNameToDownload);
+
+    System.Threading.Tasks.Task<Binary> CustomSQLGetDataAsync(string aSQLText, bool aIncludeSchema, int aMaxRecords);
+    System.Threading.Tasks.Task<bool> CompressDataToFileAsync(string aSQLText, string aFileName, string aConnectionString);
+    System.Threading.Tasks.Task<bool> CompressDataToRecordAsync(string aSQLText, string aFileName, string aFileSource, string aConnectionString);
+    System.Threading.Tasks.Task<int> CustomSQLExecuteCommandAsync(string aSQLText);
+    System.Threading.Tasks.Task<int> CheckLicenseAsync();
+    System.Threading.Tasks.Task<int> CheckUserCountAsync();
+    System.Threading.Tasks.Task<DateTime> CheckLicenseExpiryDateAsync();
+    System.Threading.Tasks.Task<TFileInfo[]> GetFileListAsync();
+    System.Threading.Tasks.Task<Binary> DownloadFilePartAsync(string FileName, int PartNo, int PartSize);
+    System.Threading.Tasks.Task<Binary> DownloadFileAsync(string FileName);
+    System.Threading.Tasks.Task RemoveFileAsync(string FileName);
+    System.Threading.Tasks.Task<string> GetSystemVersionAsync();
   }
 }

@@ -7,4 +7,8 @@ using RemObjects.DataAbstract.Server;
 
 namespace GalleFen.SmartIMSLibrary
 {
+  /// <summary>One entry of GetFileList's reply; no caller reads its fields.</summary>
+  public class TFileInfo
+  {
+  }
 }
