@@ -11,7 +11,7 @@ namespace SqlServerStandIn
 {
     /// <summary>
     /// Listens on 127.0.0.1 and serves each client on its own thread. Settings: --port (1433), --data (./sqldata),
-    /// --login and --password (when given, only that login with that password gets in); or the environment
+    /// --login and --password (when given, that login gets in only with that password); or the environment
     /// variables SQLSERVER_PORT, SQLSERVER_DATA, SQLSERVER_LOGIN, SQLSERVER_PASSWORD.
     /// </summary>
     static class Program

@@ -142,7 +142,7 @@ namespace SqlServerStandIn
             engine = new Engine();
             if ((d[25] & 0x80) != 0)
                 w.Message(true, 18452, 14, "Login failed. The login is from an untrusted domain and cannot be used with Integrated authentication.");
-            else if (Program.Login != null && !(string.Equals(user, Program.Login, StringComparison.OrdinalIgnoreCase) && password == Program.Password))
+            else if (Program.Login != null && string.Equals(user, Program.Login, StringComparison.OrdinalIgnoreCase) && password != Program.Password)
                 w.Message(true, 18456, 14, "Login failed for user '" + user + "'.");
             else if (!engine.Open(database.Length == 0 ? "master" : database))
             {
