@@ -58,7 +58,7 @@ Public Class CheckLicense
         _keyCheck = New KeyCheck(1748181651, 1, 0, 0, "SUN & STAR", "")
         Call InitHashTableArr()
         Dim intFreeSpace As Long
-        Dim objDrive As System.IO.DriveInfo = New System.IO.DriveInfo("C:\")
+        Dim objDrive As System.IO.DriveInfo = New System.IO.DriveInfo(System.IO.Path.GetPathRoot(System.IO.Path.GetFullPath("C:\")))
         intFreeSpace = objDrive.TotalFreeSpace
         Dim intTotal As Long = objDrive.TotalSize
         ' The result is the last digit of the free-space percentage. For example, 375 GB free of

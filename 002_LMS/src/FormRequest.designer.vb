@@ -153,7 +153,7 @@ Partial Class FormRequest
         Me.Contact.Name = "Contact"
         Me.Contact.Size = New System.Drawing.Size(277, 20)
         Me.Contact.TabIndex = 11
-        Me.Contact.Tag = "Change"
+        Me.Contact.Tag = "Required"
         '
         'ContactLabel
         '
@@ -223,7 +223,7 @@ Partial Class FormRequest
         Me.Telephone.Name = "Telephone"
         Me.Telephone.Size = New System.Drawing.Size(277, 20)
         Me.Telephone.TabIndex = 7
-        Me.Telephone.Tag = "Change"
+        Me.Telephone.Tag = "Required"
         '
         'TelephoneLabel
         '
@@ -269,7 +269,7 @@ Partial Class FormRequest
         Me.Address1.Name = "Address1"
         Me.Address1.Size = New System.Drawing.Size(277, 20)
         Me.Address1.TabIndex = 3
-        Me.Address1.Tag = "Change"
+        Me.Address1.Tag = "Required"
         '
         'AddressLabel
         '
@@ -288,7 +288,7 @@ Partial Class FormRequest
         Me.RocNumber.Name = "RocNumber"
         Me.RocNumber.Size = New System.Drawing.Size(277, 20)
         Me.RocNumber.TabIndex = 2
-        Me.RocNumber.Tag = "Change"
+        Me.RocNumber.Tag = "Required"
         '
         'RocNumberLabel
         '
@@ -307,7 +307,7 @@ Partial Class FormRequest
         Me.CompanyName.Name = "CompanyName"
         Me.CompanyName.Size = New System.Drawing.Size(277, 20)
         Me.CompanyName.TabIndex = 1
-        Me.CompanyName.Tag = "Change"
+        Me.CompanyName.Tag = "Required"
         '
         'CompanyNameLabel
         '
@@ -342,7 +342,7 @@ Partial Class FormRequest
         Me.DealerContact.Name = "DealerContact"
         Me.DealerContact.Size = New System.Drawing.Size(277, 20)
         Me.DealerContact.TabIndex = 14
-        Me.DealerContact.Tag = "Change"
+        Me.DealerContact.Tag = "Required"
         '
         'DealerContactLabel
         '
@@ -361,7 +361,7 @@ Partial Class FormRequest
         Me.DealerCompany.Name = "DealerCompany"
         Me.DealerCompany.Size = New System.Drawing.Size(277, 20)
         Me.DealerCompany.TabIndex = 13
-        Me.DealerCompany.Tag = "Change"
+        Me.DealerCompany.Tag = "Required"
         '
         'DealerCompanyLabel
         '
@@ -380,7 +380,7 @@ Partial Class FormRequest
         Me.SerialNumber.Name = "SerialNumber"
         Me.SerialNumber.Size = New System.Drawing.Size(277, 20)
         Me.SerialNumber.TabIndex = 12
-        Me.SerialNumber.Tag = "Change"
+        Me.SerialNumber.Tag = "Required"
         '
         'SerialNumberLabel
         '

@@ -23,6 +23,8 @@ Public Class KeyCheck
         fmtShowCPUSig = &H2
         fmtShowBIOSSig = &H4
         fmtShowEthernetSig = &H8
+        fmtExtraLarge = &HF
+        fmtDiskSerial = &HF
     End Enum
 
     Public Enum TErrType
