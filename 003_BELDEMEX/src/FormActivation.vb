@@ -66,7 +66,7 @@ Partial Public Class FormActivation
             End If
             ' The copy does not overwrite, so a file of the same name already in the licence
             ' directory raises an exception and goes to the Catch below.
-            File.Copy(txtLicenseFile.Text, SmartLicenseManager.LICENSE_DIRECTORY & "\" & filename)
+            File.Copy(txtLicenseFile.Text, IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, filename))
 
             If (LicenseAgent.ActivateLicense(filename, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent)) Then ShowLicenseInfo()
 
@@ -76,7 +76,7 @@ Partial Public Class FormActivation
             MsgBox("Activation Process Failed. Please Verify the License File is Valid" & Environment.NewLine & ex.Message, MsgBoxStyle.Exclamation, "Activation Failed")
             ' Removes the copied file so a failed activation leaves no licence file of that name
             ' behind.
-            File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & filename)
+            File.Delete(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, filename))
         End Try
     End Sub
 

@@ -151,7 +151,7 @@ Public Class FormCoverActivation
         ' still run.
         If Not LicenseFile Is Nothing Then
             ' FileMode.Create overwrites any earlier file with the same name.
-            Using FS As New FileStream((SmartLicenseManager.LICENSE_DIRECTORY & "\" & FileNameEncrypt), FileMode.Create, FileAccess.Write)
+            Using FS As New FileStream((IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, FileNameEncrypt)), FileMode.Create, FileAccess.Write)
                 LicenseFile.SaveToStream(FS)                                'Save the Binary into Hard Disk
                 FS.Flush()
                 FS.Close()
@@ -182,7 +182,7 @@ Public Class FormCoverActivation
             LicFile = Path.GetFileName(txtLicenseFile.Text)
             ' File.Copy does not overwrite, so an existing file with this name throws into the
             ' catch below.
-            File.Copy(txtLicenseFile.Text, (SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicFile))
+            File.Copy(txtLicenseFile.Text, (IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicFile)))
 
             'Licensing - Activate the Cover Key
             If LicenseAgent.ActivateCoverLicense(LicFile, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) Then
@@ -192,7 +192,7 @@ Public Class FormCoverActivation
             MsgBox("Activation Process Failed. Please Verify the License File is Valid" & Environment.NewLine & ex.Message, MsgBoxStyle.Exclamation, "Activation Failed")
             ' Removes the file at the target path so that a license that fails activation does not
             ' stay in the license directory.
-            File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicFile)
+            File.Delete(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicFile))
         End Try
     End Sub
 

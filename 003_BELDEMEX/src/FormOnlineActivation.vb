@@ -129,7 +129,7 @@ Public Class FormOnlineActivation
         fdata = SmartConnectionLib.Instance().SmartDynamicSQL.DownloadFile(str)
 
         If Not fdata Is Nothing Then
-            Using fstream As New FileStream(SmartLicenseManager.LICENSE_DIRECTORY & "\" & str, FileMode.Create, FileAccess.Write)
+            Using fstream As New FileStream(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, str), FileMode.Create, FileAccess.Write)
                 fdata.SaveToStream(fstream)
                 fstream.Flush()
                 fstream.Close()

@@ -5,6 +5,9 @@ Public Class FormRequest
     Const FileDirectory = "C:\SmartActivation"
     Public Sub New()
         InitializeComponent()
+        ' Mono's BindingSource drops a DataMember set before its data set holds the table, so it is set
+        ' again here, now that LicenseInfo is there.
+        bsLicenseDataSet.DataMember = "LicenseInfo"
         license.CreateKc()
     End Sub
 

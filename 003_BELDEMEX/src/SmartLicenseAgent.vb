@@ -124,7 +124,7 @@ Public Class SmartLicenseAgent
 			For i = 0 To 1
 				LicManager.FindLicenseByName(LicManager.SmartLicInfo.ProductName)
 				If LicManager.SmartLicInfo.CoverProductSerialKey <> "" Then
-					sLicPath = SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicManager.SmartLicInfo.CoverProductSerialKey & "_lic.encrypt"
+					sLicPath = IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicManager.SmartLicInfo.CoverProductSerialKey & "_lic.encrypt")
 					If System.IO.File.Exists(sLicPath) Then
 						My.Computer.FileSystem.DeleteFile(sLicPath)
 					End If
@@ -132,7 +132,7 @@ Public Class SmartLicenseAgent
 					i = 1
 				End If
 			Next
-			sLicPath = SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicManager.SmartLicInfo.ProductSerialKey & "_lic.encrypt"
+			sLicPath = IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicManager.SmartLicInfo.ProductSerialKey & "_lic.encrypt")
 			If System.IO.File.Exists(sLicPath) Then
 				My.Computer.FileSystem.DeleteFile(sLicPath)
 			End If
@@ -147,20 +147,20 @@ Public Class SmartLicenseAgent
 			Call LicenseManager.FindLicenseByName(ProductName)
 			If LicenseManager.SmartLicInfo.FileExpiryDate <= Today Then
 				MsgBox("This License File already expired, Activation Process Abort", MsgBoxStyle.Critical, "Activation Failed")
-                System.IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+                System.IO.File.Delete(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicenseFileName))
                 Return False
             Else
                 If LicenseManager.SmartLicInfo.ProductSerialKey <> "" Then
                     If LicenseAgent.IsLicenseKeyValid(LicenseManager.SmartLicInfo.ProductLicenseKey) = False Then
                         MsgBox("Invalid License File. License Key does not Match with Registration Key" & Environment.NewLine & "Process Abort!", MsgBoxStyle.Exclamation, "Activation Failed")
-                        IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+                        IO.File.Delete(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicenseFileName))
                         Return False
                     End If
 
                     MsgBox("Product Activation Completed", MsgBoxStyle.Information, "Activation Completed")
                     Return True
                 Else
-                    IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+                    IO.File.Delete(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicenseFileName))
                     MsgBox("Activation Failed, Please Verify the License File with Vendor.")
                     Return False
                 End If
@@ -264,7 +264,7 @@ Public Class SmartLicenseAgent
 				MsgBox("Cover Activation Completed", MsgBoxStyle.Information, "Activation Completed")
 				Return True
 			Else
-				IO.File.Delete(SmartLicenseManager.LICENSE_DIRECTORY & "\" & LicenseFileName)
+				IO.File.Delete(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, LicenseFileName))
 				MsgBox("Cover Activation Failed, Please Verify the License File with Vendor.")
 				Return False
 			End If
@@ -340,10 +340,10 @@ Public Class SmartLicenseAgent
     End Function
 	Public Function RetrieveLicenseFile(ProductSerialKey As String) As Boolean
 		Try
-			If System.IO.File.Exists(SmartLicenseManager.LICENSE_DIRECTORY & "\" &
-									 ProductSerialKey & "_lic.encrypt") Then
-				If System.IO.File.GetLastWriteTime(SmartLicenseManager.LICENSE_DIRECTORY & "\" &
-												   ProductSerialKey & "_lic.encrypt").Date = Today Then
+			If System.IO.File.Exists(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY,
+									 ProductSerialKey & "_lic.encrypt")) Then
+				If System.IO.File.GetLastWriteTime(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY,
+												   ProductSerialKey & "_lic.encrypt")).Date = Today Then
 					Exit Function
 				End If
 			End If
@@ -352,7 +352,7 @@ Public Class SmartLicenseAgent
 			SmartConnectionLib.Instance.SmartDynamicSQL.LicenseFileEncrypt(ProductSerialKey, strEncryptLicName)
 			Dim ReturnFile As RemObjects.SDK.Types.Binary = SmartConnectionLib.Instance.SmartDynamicSQL.DownloadFile(strEncryptLicName)
 			If Not ReturnFile Is Nothing Then
-				Using file As FileStream = New FileStream(SmartLicenseManager.LICENSE_DIRECTORY & "\" & strEncryptLicName, FileMode.Create, System.IO.FileAccess.Write)
+				Using file As FileStream = New FileStream(IO.Path.Combine(SmartLicenseManager.LICENSE_DIRECTORY, strEncryptLicName), FileMode.Create, System.IO.FileAccess.Write)
 					ReturnFile.SaveToStream(file)
 					file.Flush()
 					file.Close()

@@ -562,4 +562,11 @@ Public Class SmartLicenseInfo
         End Set
     End Property
 
+    ''' <summary>
+    ''' A copy of this record, so that a scan keeps one entry per licence file.
+    ''' </summary>
+    Public Function Clone() As SmartLicenseInfo
+        Return CType(Me.MemberwiseClone(), SmartLicenseInfo)
+    End Function
+
 End Class

@@ -78,7 +78,7 @@ Public Class SmartLicenseManager
                 DownloadCorruptLicnesefile(serialKey, fi.FullName)
             Else
                 If Validate_License(strKey) Then
-                    SmartLicenseInfoCol.Add(FSmartLicenseInfo)
+                    SmartLicenseInfoCol.Add(FSmartLicenseInfo.Clone())
                 End If
             End If
         Next
