@@ -524,6 +524,38 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Zips a backup job's .bak into a .zip of the same name beside it. The folder is the end of
+    ''' JobDesc, "Schedule Backup Database In <folder>". The .bak is deleted when DelBackupFile is
+    ''' "Y". Each step and any failure is logged.
+    ''' </summary>
+    Private Sub ZipFileProcess(ByVal BackupFileName As String, ByVal JobDesc As String, ByVal DelBackupFile As String)
+        Dim sBackupPath As String
+        Dim sBakFile As String
+        Dim sZipFile As String
+
+        Try
+            sBackupPath = JobDesc.Substring(Len("Schedule Backup Database In "))
+            sBakFile = Path.Combine(sBackupPath, BackupFileName & ".bak")
+            sZipFile = Path.Combine(sBackupPath, BackupFileName & ".zip")
+            If File.Exists(sZipFile) Then
+                File.Delete(sZipFile)
+            End If
+            Using oZip As Compression.ZipArchive = Compression.ZipFile.Open(sZipFile, Compression.ZipArchiveMode.Create)
+                Compression.ZipFileExtensions.CreateEntryFromFile(oZip, sBakFile, BackupFileName & ".bak")
+            End Using
+            lstLog.Items.Add("[" & Date.Now.ToString & "] Zip Backup File " & sZipFile)
+
+            If DelBackupFile = "Y" Then
+                File.Delete(sBakFile)
+                lstLog.Items.Add("[" & Date.Now.ToString & "] Delete Backup File " & sBakFile)
+            End If
+        Catch ex As Exception
+            lstLog.Items.Add("[" & Date.Now.ToString & "] Error Zip Backup File. " & ex.Message.ToString)
+        End Try
+
+    End Sub
+
+    ''' <summary>
     ''' Runs an executable, waits for it to exit and returns True. Any exception is logged and gives
     ''' False.
     ''' </summary>

@@ -3,6 +3,7 @@ Public Class frmScheduleTask
     Public sUserInputCond As String
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Close()
         Dispose()
     End Sub
 

@@ -1,0 +1,307 @@
+Imports System.Configuration
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports SmartSchedule
+
+''' <summary>SmartSchedule's jobs against the SQL Server stand-in. The start's licence check refuses here, so the
+''' tests drive frmMain's own members behind it, on the default frmMain (frmScheduleTask reaches it by that name)
+''' with connStr built from My.Settings the way Load builds it. When SQLSERVER_PORT is set, the server setting
+''' points at that port of this machine. Each test runs in a fresh working folder.</summary>
+Public Class SmartScheduleTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+    Private Const NoLicence As String = "Active Smart product license was not found."
+    Private Shared ReadOnly App As Assembly = GetType(frmMain).Assembly
+    Private Shared ReadOnly Settings As ApplicationSettingsBase = CType(App.GetType("SmartSchedule.My.MySettings").GetProperty("Default", Flags).GetValue(Nothing), ApplicationSettingsBase)
+    Private Shared ReadOnly ConfiguredServer As String = CStr(Settings("sServerName"))
+    Private ReadOnly BackupDir As String
+    Private ReadOnly BackupName As String = "SalesDB" & Today.Day & Today.Month & Today.Year
+    Private ReadOnly f As frmMain
+
+    Shared Sub New()
+        UsePort()
+    End Sub
+
+    ''' <summary>Points the server setting (in memory only) at SQLSERVER_PORT of this machine when that is set.</summary>
+    Private Shared Sub UsePort()
+        Dim port As String = Environment.GetEnvironmentVariable("SQLSERVER_PORT")
+        If port IsNot Nothing Then Settings("sServerName") = "127.0.0.1," & port
+    End Sub
+
+    Public Sub New()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "smartschedule-" & Guid.NewGuid().ToString("N"))
+        BackupDir = Path.Combine(dir, "backup")
+        Directory.CreateDirectory(BackupDir)
+        Directory.SetCurrentDirectory(dir)
+        f = NewMain()
+        f.ExecuteSQLStmt("Create Database SalesDB")     ' fails quietly once it exists
+        f.ExecuteSQLStmt("Drop Table ScheduleTime")
+        f.CheckTable(f.connStr)
+        f.CheckTable(f.connStr)
+        f.Conn = New SqlConnection(f.connStr)
+        f.RefreshScheduleList()
+    End Sub
+
+    ''' <summary>A new default frmMain with the sLast* values and connStr that Load sets (SQL login).</summary>
+    Private Shared Function NewMain() As frmMain
+        Dim forms As Object = App.GetType("SmartSchedule.My.MyProject").GetProperty("Forms", Flags).GetValue(Nothing)
+        forms.GetType().GetProperty("frmMain").SetValue(forms, Nothing)
+        Dim m As frmMain = CType(forms.GetType().GetProperty("frmMain").GetValue(forms), frmMain)
+        CType(Member(m, "TimerAuto"), Timer).Enabled = False
+        m.sLastwTrusted = CStr(Settings("sIsTrusted"))
+        m.sLastServerName = CStr(Settings("sServerName"))
+        m.sLastUserName = CStr(Settings("sUserName")).Substring(8)
+        m.sLastPwd = CStr(Settings("sPwd")).Substring(8)
+        m.connStr = "Data Source=" & m.sLastServerName & ";Initial Catalog=Master;Persist Security Info=True;User ID=" & Trim(m.sLastUserName) & ";Password=" & Trim(m.sLastPwd)
+        Return m
+    End Function
+
+    Private Shared Function Member(o As Object, name As String) As Object
+        Return o.GetType().GetProperty(name, Flags).GetValue(o)
+    End Function
+
+    ''' <summary>Calls a private member; an event handler without args gets (Nothing, EventArgs.Empty).</summary>
+    Private Shared Sub Invoke(o As Object, name As String, ParamArray args() As Object)
+        Dim m As MethodInfo = o.GetType().GetMethod(name, Flags)
+        If args.Length = 0 AndAlso m.GetParameters().Length = 2 Then args = {Nothing, EventArgs.Empty}
+        m.Invoke(o, args)
+    End Sub
+
+    Private Shared Function Ctl(w As Form, name As String) As Control
+        Return w.Controls.Find(name, True)(0)
+    End Function
+
+    Private Shared Sub Tick(w As Form, ParamArray names() As String)
+        For Each name In names
+            CType(Ctl(w, name), CheckBox).Checked = True
+        Next
+    End Sub
+
+    ''' <summary>Acts once on the first T shown and closes it if still open; other windows go to inner. The work runs
+    ''' from the form's message loop, so the boxes it opens are answered too.</summary>
+    Private Shared Function Act(Of T As Form)(work As Action(Of T), Optional inner As Func(Of Form, Boolean) = Nothing) As Func(Of Form, Boolean)
+        Dim done As Boolean
+        Return Function(w)
+                   If Not TypeOf w Is T Then Return inner IsNot Nothing AndAlso inner(w)
+                   If Not done Then w.BeginInvoke(Sub()
+                                                      work(CType(w, T))
+                                                      If Not w.IsDisposed Then w.Close()
+                                                  End Sub)
+                   done = True
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Opens frmScheduleTask with frmMain's Add button, lets fill set it, then clicks Save and Close.</summary>
+    Private Sub AddTask(fill As Action(Of Form), Optional inner As Func(Of Form, Boolean) = Nothing)
+        RunDialogs(Sub() Invoke(f, "btnAdd_Click"),
+                   Act(Of frmScheduleTask)(Sub(w)
+                                               fill(w)
+                                               CType(Ctl(w, "btnSave"), Button).PerformClick()
+                                               CType(Ctl(w, "btnClose"), Button).PerformClick()
+                                           End Sub, inner))
+    End Sub
+
+    ''' <summary>A Monday backup of SalesDB into BackupDir.</summary>
+    Private Sub BackupJob(w As Form, ParamArray extra() As String)
+        Tick(w, "ChkMon")
+        CType(Ctl(w, "RadioButton2"), RadioButton).Checked = True
+        CType(Ctl(w, "cboDBName"), ComboBox).SelectedItem = "SalesDB"
+        Ctl(w, "txtBackUpPath").Text = BackupDir
+        Tick(w, extra)
+    End Sub
+
+    Private Function Jobs() As List(Of masterDataSet.ScheduleTimeRow)
+        Return CType(Member(f, "MasterDataSet"), masterDataSet).ScheduleTime.Cast(Of masterDataSet.ScheduleTimeRow).ToList()
+    End Function
+
+    Private Function Log() As List(Of String)
+        Return CType(Ctl(f, "lstLog"), ListBox).Items.Cast(Of Object).Select(Function(x) x.ToString().Substring(x.ToString().IndexOf("] ") + 2)).ToList()
+    End Function
+
+    Private Function Columns() As Integer
+        Dim t As New DataTable
+        Using da As New SqlDataAdapter("select name from syscolumns where id in (select id from sysobjects where name ='ScheduleTime')", f.connStr)
+            da.Fill(t)
+        End Using
+        Return t.Rows.Count
+    End Function
+
+    Private Sub RunSql(sql As String)
+        f.ExecuteSQLStmt(sql)
+        f.RefreshScheduleList()
+    End Sub
+
+#Region "Start, connection, ScheduleTime"
+    <Fact> Public Sub Start_SaysNoLicenceAndEnds()
+        RunDialogs(Sub() App.GetType("SmartSchedule.My.MyApplication").GetMethod("Main", Flags).Invoke(Nothing, {New String() {}}))
+        Dim forms As Object = App.GetType("SmartSchedule.My.MyProject").GetProperty("Forms", Flags).GetValue(Nothing)
+        Dim main As Form = CType(forms.GetType().GetField("m_frmMain", Flags).GetValue(forms), Form)     ' the main form, as started
+        CType(Member(main, "TimerAuto"), Timer).Enabled = False
+        Assert.Equal({NoLicence}, Messages)
+        Assert.True(main.IsDisposed)
+    End Sub
+
+    <Fact> Public Sub TestConnection_ReportsTheServerState()
+        Assert.True(f.TestConnection())
+        Assert.Equal("Status : Connected to Server", Ctl(f, "lblStatus").Text)
+        f.connStr = "Data Source=127.0.0.1,1;Initial Catalog=Master;User ID=sa;Password=;Connect Timeout=1"
+        Assert.False(f.TestConnection())
+        Assert.Equal("Status : Disconnected to Server", Ctl(f, "lblStatus").Text)
+    End Sub
+
+    <Fact> Public Sub CheckTable_CreatesTheTableThenAddsLaterColumns()
+        f.ExecuteSQLStmt("Drop Table ScheduleTime")
+        f.CheckTable(f.connStr)
+        RunSql("Insert Into ScheduleTime(JobCode, JobFunction) Values('1000000', 'a')")
+        Assert.Equal(16, Columns())
+
+        f.CheckTable(f.connStr)
+        f.RefreshScheduleList()
+        Assert.Equal(19, Columns())
+        Assert.Equal({"N", "N"}, {CStr(Jobs()(0)("ZipDB")), CStr(Jobs()(0)("DelBackupFile"))})
+        Assert.Equal(1, CType(Member(f, "ScheduleTimeBindingSource"), BindingSource).Count)
+    End Sub
+#End Region
+
+#Region "frmScheduleTask"
+    <Fact> Public Sub AddTask_NeedsADay()
+        AddTask(Sub(w) Ctl(w, "txtBackUpPath").Text = BackupDir)
+        Assert.Equal({"Please Select at least One Day for Daily Setting"}, Messages)
+        Assert.Empty(Jobs())
+    End Sub
+
+    <Fact> Public Sub AddTask_NeedsAnExistingFolder()
+        AddTask(Sub(w)
+                    BackupJob(w)
+                    Ctl(w, "txtBackUpPath").Text = Path.Combine(BackupDir, "missing")
+                End Sub)
+        Assert.Equal({"Invalid Directory"}, Messages)
+        Assert.Empty(Jobs())
+    End Sub
+
+    <Fact> Public Sub AddTask_SavesBackupJobsNumberedFrom1000000()
+        Dim dbs As New List(Of String)
+        For i = 1 To 2
+            AddTask(Sub(w)
+                        dbs = CType(Ctl(w, "cboDBName"), ComboBox).Items.Cast(Of String).ToList()
+                        BackupJob(w, "chkZip")
+                    End Sub)
+        Next
+        Assert.Contains("SalesDB", dbs)
+        Assert.DoesNotContain("master", dbs)
+        Assert.Equal({"1000000", "1000001"}, Jobs().Select(Function(r) r.JobCode.Trim()))
+        Assert.Equal("Backup Database [SalesDB] To Disk = '" & BackupDir & "\" & BackupName & ".bak' With Format", Jobs()(0).JobFunction)
+        Assert.Equal({"Y", "N", "Schedule Backup Database In " & BackupDir}, {CStr(Jobs()(0)("ZipDB")), CStr(Jobs()(0)("DelBackupFile")), Jobs()(0).JobDesc})
+    End Sub
+
+    <Fact> Public Sub AddTask_CtrlSpaceTakesAUserCondition()
+        Const cond As String = "Update [SalesDB].[dbo].[Stock] Set Qty = 0"
+        AddTask(Sub(w)
+                    Tick(w, "ChkMon")
+                    Invoke(w, "cboTimer_KeyDown", w, New KeyEventArgs(Keys.ControlKey))
+                    Invoke(w, "cboTimer_KeyDown", w, New KeyEventArgs(Keys.Space))
+                End Sub,
+                Act(Of frmUserInput)(Sub(u)
+                                         Ctl(u, "txtUserInput").Text = cond
+                                         CType(Ctl(u, "Button1"), Button).PerformClick()
+                                     End Sub))
+        Assert.Equal({cond, "Saving Schedule Task Sucessfully"}, Messages)
+        Assert.Equal({cond, "User Input Condition - " & cond}, {Jobs()(0).JobFunction, Jobs()(0).JobDesc})
+    End Sub
+#End Region
+
+#Region "Execute, delete, timed run, table adapter"
+    <Fact> Public Sub Execute_BackupIsZippedAndStamped()
+        AddTask(Sub(w) BackupJob(w, "chkZip", "chkDelFile"))
+        RunSql("Update ScheduleTime Set LastRunDate = '2000-01-01'")
+        Invoke(f, "btnExecute_Click")
+        f.RefreshScheduleList()
+
+        Dim zip As String = Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(BackupDir, BackupName & ".zip")))
+        Assert.StartsWith("PK", zip)
+        Assert.Contains(BackupName & ".bak", zip)
+        Assert.False(File.Exists(Path.Combine(BackupDir, BackupName & ".bak")))
+        Assert.Equal(Today, Jobs()(0).LastRunDate.Date)
+        Assert.Equal("Complete Task.", Log().Last())
+    End Sub
+
+    <Fact> Public Sub Execute_LogsAZipFailure()
+        AddTask(Sub(w) BackupJob(w, "chkZip"))
+        Directory.Delete(BackupDir)
+        Invoke(f, "btnExecute_Click")
+        Assert.StartsWith("Error Zip Backup File. ", Log()(1))
+        Assert.Equal("Complete Task.", Log().Last())
+    End Sub
+
+    <Fact> Public Sub Delete_RemovesTheSelectedJob()
+        RunSql("Insert Into ScheduleTime(JobCode, JobFunction) Values('1000000', 'a') Insert Into ScheduleTime(JobCode, JobFunction) Values('1000001', 'b')")
+        CType(Member(f, "ScheduleTimeBindingSource"), BindingSource).Position = 1
+        Invoke(f, "btnDelete_Click")
+        Assert.Equal({"1000000"}, Jobs().Select(Function(r) r.JobCode.Trim()))
+    End Sub
+
+    <Fact> Public Sub TimedRun_ChecksOnlyAtMinute0And30()
+        Dim minute As Integer = Date.Now.Minute
+        Invoke(f, "RunScheduleJob")
+        If Date.Now.Minute = minute Then Assert.Equal(minute Mod 30 = 0, Log().Contains("Check Schedule Status "))
+    End Sub
+
+    <Fact> Public Sub TableAdapter_WritesEditsAndDeletes()
+        RunSql("Insert Into ScheduleTime(JobCode, DBName) Values('1000000', 'SalesDB') Insert Into ScheduleTime(JobCode, DBName) Values('1000001', 'SalesDB')")
+        Jobs()(0).DBName = "OtherDB"
+        Jobs()(1).Delete()
+        Invoke(f, "ScheduleTimeBindingNavigatorSaveItem_Click")
+        f.RefreshScheduleList()
+        Assert.Equal({"1000000 OtherDB"}, Jobs().Select(Function(r) r.JobCode.Trim() & " " & r.DBName))
+    End Sub
+#End Region
+
+#Region "Check Updates, Config, tray menu"
+    <Fact> Public Sub CheckUpdates_SaysTheUpdaterIsMissing()
+        Dim caption As String = Nothing
+        RunDialogs(Sub() Invoke(f, "btnCheckUpdates_Click"), Function(w)
+                                                                  caption = w.Text
+                                                                  Return False
+                                                              End Function)
+        Assert.Equal("SmartUpdater.exe Not Found", caption)
+        Assert.Single(Messages)
+    End Sub
+
+    <Fact> Public Sub Config_SaveIsReadByTheNextStart()
+        Dim names = {"sIsTrusted", "sServerName", "sUserName", "sPwd"}
+        Dim before = names.Select(Function(n) Settings(n)).ToArray()
+        Dim shown As String = Nothing
+        Try
+            RunDialogs(Sub() Invoke(f, "btnConfig_Click"),
+                       Act(Of frmConfigure)(Sub(w)
+                                                shown = Ctl(w, "txtServerName").Text
+                                                Tick(w, "chkTrusted")
+                                                Ctl(w, "txtServerName").Text = "otherhost"
+                                                Ctl(w, "txtUserName").Text = "bob"
+                                                CType(Ctl(w, "btnSave"), Button).PerformClick()
+                                            End Sub))
+            Settings.Reload()
+            Assert.Equal(f.sLastServerName, shown)
+            Assert.Equal({"TrustedY", "otherhost", "UserNamebob", "Password" & f.sLastPwd}, names.Select(Function(n) CStr(Settings(n))))
+        Finally
+            For i = 0 To names.Length - 1
+                Settings(names(i)) = before(i)
+            Next
+            Settings("sServerName") = ConfiguredServer
+            Settings.Save()
+            UsePort()
+        End Try
+    End Sub
+
+    <Fact> Public Sub Tray_OpenSettingShowsTheWindowAndTerminateEndsIt()
+        RunDialogs(Sub() Invoke(f, "OpenSettingToolStripMenuItem_Click"))
+        CType(Member(f, "TimerAuto"), Timer).Enabled = False
+        Assert.Equal({NoLicence}, Messages)     ' showing it runs Load, whose licence check refuses here
+        Assert.True(f.IsDisposed)
+        Dim g As frmMain = NewMain()
+        Invoke(g, "TerminateToolStripMenuItem_Click")
+        Assert.True(g.IsDisposed)
+    End Sub
+#End Region
+End Class
