@@ -19,7 +19,7 @@ namespace GalleFen.Tests
             dialog.Show();
             Find<ComboBoxEdit>(dialog, "cboServerName").EditValue = Pos.Server;
             Find<ComboBoxEdit>(dialog, "cboDatabase").EditValue = database;
-            Find<TextEdit>(dialog, "txtUserName").EditValue = "sa";
+            Find<TextEdit>(dialog, "txtUserName").EditValue = "pos";
             Find<TextEdit>(dialog, "txtPassword").EditValue = password;
             return dialog;
         }
@@ -77,7 +77,7 @@ namespace GalleFen.Tests
                 Find<TextEdit>(dialog, "txtPassword").EditValue = "wrong";
                 Find<ComboBoxEdit>(dialog, "cboServerName").EditValue = Pos.Server + " ";
                 Dialogs.Run(() => database.PerformClick(database.Properties.Buttons[0]));
-                Assert.Contains("Login failed for user 'sa'.", Assert.Single(Dialogs.Messages));
+                Assert.Contains("Login failed for user 'pos'.", Assert.Single(Dialogs.Messages));
             }
         }
 
@@ -91,7 +91,7 @@ namespace GalleFen.Tests
 
                 Find<TextEdit>(dialog, "txtPassword").EditValue = "wrong";
                 Dialogs.Run(() => Find<SimpleButton>(dialog, "btnTestConnection").PerformClick());
-                Assert.Contains("Login failed for user 'sa'.", Assert.Single(Dialogs.Messages));
+                Assert.Contains("Login failed for user 'pos'.", Assert.Single(Dialogs.Messages));
             }
         }
 

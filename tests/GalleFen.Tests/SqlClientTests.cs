@@ -6,15 +6,15 @@ using Xunit;
 
 namespace GalleFen.Tests
 {
-    /// <summary>The POS database on the SQL Server stand-in that tests/run starts (login sa / Secret123).</summary>
+    /// <summary>The POS database on the SQL Server stand-in that tests/run starts (login pos / Secret123).</summary>
     internal static class Pos
     {
-        public static readonly string Server = "127.0.0.1," + (Environment.GetEnvironmentVariable("SQL_PORT") ?? "1433");
+        public static readonly string Server = "127.0.0.1,1433";
         public const string Password = "Secret123";
 
         public static string ConnectionString(string database, string password = Password)
         {
-            return new SqlConnectionStringBuilder { DataSource = Server, InitialCatalog = database, UserID = "sa", Password = password }.ConnectionString;
+            return new SqlConnectionStringBuilder { DataSource = Server, InitialCatalog = database, UserID = "pos", Password = password }.ConnectionString;
         }
 
         /// <summary>Makes the database (if new) with a SysSetting row, and points SmartSQLClient at it.</summary>
@@ -58,7 +58,7 @@ namespace GalleFen.Tests
             Pos.Prepare("PosStock");
             try
             {
-                SmartClientEmbeddedDB.Instance().UpdatePOSConnectionInfo(Pos.Server, "PosStock", "sa", Pos.Password, "N", Pos.ConnectionString("PosStock"));
+                SmartClientEmbeddedDB.Instance().UpdatePOSConnectionInfo(Pos.Server, "PosStock", "pos", Pos.Password, "N", Pos.ConnectionString("PosStock"));
                 SmartSQLClientStock.ReInitInstance();
                 SmartSQLClientStock stock = SmartSQLClientStock.Instance();
 
@@ -86,7 +86,7 @@ namespace GalleFen.Tests
 
             Assert.False(connected);
             Assert.Equal(2, Dialogs.Messages.Count);
-            Assert.Contains("Login failed for user 'sa'", Dialogs.Messages[1]);
+            Assert.Contains("Login failed for user 'pos'", Dialogs.Messages[1]);
         }
 
         [Fact]

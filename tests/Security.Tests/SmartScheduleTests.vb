@@ -6,27 +6,15 @@ Imports SmartSchedule
 
 ''' <summary>SmartSchedule's jobs against the SQL Server stand-in. The start's licence check refuses here, so the
 ''' tests drive frmMain's own members behind it, on the default frmMain (frmScheduleTask reaches it by that name)
-''' with connStr built from My.Settings the way Load builds it. When SQLSERVER_PORT is set, the server setting
-''' points at that port of this machine. Each test runs in a fresh working folder.</summary>
+''' with connStr built from My.Settings the way Load builds it. Each test runs in a fresh working folder.</summary>
 Public Class SmartScheduleTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Const NoLicence As String = "Active Smart product license was not found."
     Private Shared ReadOnly App As Assembly = GetType(frmMain).Assembly
     Private Shared ReadOnly Settings As ApplicationSettingsBase = CType(App.GetType("SmartSchedule.My.MySettings").GetProperty("Default", Flags).GetValue(Nothing), ApplicationSettingsBase)
-    Private Shared ReadOnly ConfiguredServer As String = CStr(Settings("sServerName"))
     Private ReadOnly BackupDir As String
     Private ReadOnly BackupName As String = "SalesDB" & Today.Day & Today.Month & Today.Year
     Private ReadOnly f As frmMain
-
-    Shared Sub New()
-        UsePort()
-    End Sub
-
-    ''' <summary>Points the server setting (in memory only) at SQLSERVER_PORT of this machine when that is set.</summary>
-    Private Shared Sub UsePort()
-        Dim port As String = Environment.GetEnvironmentVariable("SQLSERVER_PORT")
-        If port IsNot Nothing Then Settings("sServerName") = "127.0.0.1," & port
-    End Sub
 
     Public Sub New()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "smartschedule-" & Guid.NewGuid().ToString("N"))
@@ -288,9 +276,7 @@ Public Class SmartScheduleTests
             For i = 0 To names.Length - 1
                 Settings(names(i)) = before(i)
             Next
-            Settings("sServerName") = ConfiguredServer
             Settings.Save()
-            UsePort()
         End Try
     End Sub
 
