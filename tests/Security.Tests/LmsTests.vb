@@ -133,8 +133,18 @@ Public Class LmsTests
     <Fact>
     Public Sub ShowActivationForm_KeyIsRefusedWithKeyError()
         Dim lic As New LMS.CheckLicense()
+        ' Activate is clicked until its refusal has been answered, then Close.
         RunDialogs(Sub() lic.ShowActivationForm(),
-                   Answer(Of LMS.FormActivation)({"textBoxLicKey", "ABCD-EFGH-1234"}, "buttonActivate", "buttonClose"))
+                   Function(f)
+                       If Not TypeOf f Is LMS.FormActivation Then Return False
+                       Dim refused As Boolean = Messages.Count > 1
+                       f.BeginInvoke(Sub()
+                                         If refused Then Click(f, "buttonClose") : Return
+                                         Fill(f, {"textBoxLicKey", "ABCD-EFGH-1234"})
+                                         Click(f, "buttonActivate")
+                                     End Sub)
+                       Return True
+                   End Function)
         Assert.Equal({KeyError(), KeyError()}, Messages)
     End Sub
 
