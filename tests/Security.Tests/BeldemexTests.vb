@@ -181,6 +181,11 @@ Public Class BeldemexTests
         Assert.False(File.Exists(licPath("C1")))
     End Sub
 
+    <Fact> Public Sub OnlineActivation_EndsInTheServerErrorWithoutACrash()
+        OnActivationScreen("SmartPOS", Sub(f) Click(f, "btnOnlineActivation"))
+        Assert.Contains(Messages, Function(m) m.StartsWith("Error Connecting to Smart Activation Server."))
+    End Sub
+
     <Fact> Public Sub CoverOnlineActivation_EndsInTheServerError()
         CoverFile()
         OnActivationScreen("SmartPOS", Sub(f) Click(f, "btnActivateCover"),
