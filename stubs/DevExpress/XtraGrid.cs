@@ -27,14 +27,6 @@ namespace DevExpress.XtraGrid.Columns
                 return null;
             }
         }
-
-        public GridColumn AddField(string fieldName)
-        {
-            GridColumn column = new GridColumn();
-            column.FieldName = fieldName;
-            Add(column);
-            return column;
-        }
     }
 }
 

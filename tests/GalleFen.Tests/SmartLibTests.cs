@@ -67,8 +67,8 @@ namespace GalleFen.Tests
             Assert.Equal(DBNull.Value, destination.Rows[0]["Qty"]);
 
             var view = new GridView();
-            view.Columns.AddField("Code").Caption = "Kode";
-            view.Columns.AddField("Name");
+            view.Columns.Add(new DevExpress.XtraGrid.Columns.GridColumn { FieldName = "Code", Caption = "Kode" });
+            view.Columns.Add(new DevExpress.XtraGrid.Columns.GridColumn { FieldName = "Name" });
             SmartLib.DBMakeGridViewCaptionAsColumnName(ref view, ref source);
             Assert.Equal(new[] { "Code", "Name" }, view.Columns.Select(c => c.Caption));
         }
