@@ -30,7 +30,7 @@ namespace GalleFen {
 
 		public static void CallMDI(XtraForm fParentForm, string strFormName) {
 			try {
-				Assembly myAssembly = Assembly.GetExecutingAssembly();
+				Assembly myAssembly = Assembly.GetCallingAssembly();
 				XtraForm childForm = (XtraForm)myAssembly.CreateInstance(strFormName, true);
 				childForm.MdiParent = fParentForm;
 				
@@ -72,7 +72,7 @@ namespace GalleFen {
 		
 		public static void CallFormAsDialog(string strFormName) {
 			try {
-				Assembly myAssembly = Assembly.GetExecutingAssembly();
+				Assembly myAssembly = Assembly.GetCallingAssembly();
 				XtraForm childForm = (XtraForm)myAssembly.CreateInstance(strFormName, true);
 
 

@@ -139,9 +139,9 @@ Public Class FormRequest
         Dim sCmd As String
 
         If SecurityCode.Text <> String.Empty Then
-            sCmd = "SELECT CompanyName FROM LicenseActivate WHERE SecurityCode=" + ConvertStr(SecurityCode.Text) + "AND RegID=" + ConvertStr(SerialNumber.Text)
+            sCmd = "SELECT CompanyName, ActivationStatus, HardLockStatus, LicKey, UsedStatus FROM LicenseActivate WHERE SecurityCode=" + ConvertStr(SecurityCode.Text) + "AND RegID=" + ConvertStr(SerialNumber.Text)
         Else
-            sCmd = "SELECT CompanyName FROM LicenseActivate WHERE UserID=" + ConvertStr(sCompanyName) + "AND RegID=" + ConvertStr(SerialNumber.Text)
+            sCmd = "SELECT CompanyName, ActivationStatus, HardLockStatus, LicKey, UsedStatus FROM LicenseActivate WHERE UserID=" + ConvertStr(sCompanyName) + "AND RegID=" + ConvertStr(SerialNumber.Text)
         End If
 
         Dim comd As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(sCmd, cnnServer)

@@ -32,21 +32,25 @@ namespace GalleFen.Tests
             }
         }
 
+        public class HostChildForm : XtraForm { }
+
         [Fact]
-        public void CallByName_WrongNameShowsInvalidFormName()
+        public void CallByName_OpensTheCallersFormAndSaysInvalidFormNameOtherwise()
         {
             using (var parent = new XtraForm { IsMdiContainer = true })
             {
                 parent.Show();
+                Form shown = null;
                 Dialogs.Run(() =>
                 {
+                    SmartLib.CallMDI(parent, "GalleFen.Tests.SmartLibTests+HostChildForm");
+                    Assert.IsType<HostChildForm>(Assert.Single(parent.MdiChildren)).Close();
+                    SmartLib.CallFormAsDialog("GalleFen.Tests.SmartLibTests+HostChildForm");
                     SmartLib.CallMDI(parent, "GalleFen.NoSuchForm");
                     SmartLib.CallFormAsDialog("GalleFen.NoSuchForm");
-                    SmartLib.CallFormAsDialog("GalleFen.SmartROConnectionDialog");
-                });
-                Assert.Equal(new[] { "Invalid Form name.", "Invalid Form name." }, Dialogs.Messages.Take(2));
-                // GalleFen's only form wants its connection string, so it can't be made by name.
-                Assert.Contains("MissingMethodException", Dialogs.Messages[2]);
+                }, top => { if (top is HostChildForm) { shown = top; top.Close(); return true; } return false; });
+                Assert.NotNull(shown);
+                Assert.Equal(new[] { "Invalid Form name.", "Invalid Form name." }, Dialogs.Messages);
             }
         }
 

@@ -61,6 +61,8 @@ Public Class LmsTests
     Private Shared ReadOnly RequestFields As String() = {"CompanyName", "ACME", "RocNumber", "R1", "Address1", "A1",
         "Telephone", "T1", "Contact", "C1", "SerialNumber", "S1", "DealerCompany", "D1", "DealerContact", "DC1"}
 
+    Private Shared lastStatus As String
+
     ''' <summary>Opens LMS FormRequest, fills fields and clicks button; returns the message texts.</summary>
     Private Shared Function RunRequest(fields As String(), button As String, Optional boxAnswer As DialogResult = DialogResult.OK) As List(Of String)
         Dim form As New LMS.FormRequest(0)
@@ -70,6 +72,7 @@ Public Class LmsTests
                        Fill(form, fields)
                        Click(form, button)
                    End Sub, boxAnswer:=boxAnswer)
+        lastStatus = form.Controls.Find("StatusLabel", True)(0).Text
         form.Dispose()
         Return Messages.ToList()
     End Function
@@ -94,9 +97,10 @@ Public Class LmsTests
             Catch ex As SqlException ' it exists / it doesn't
             End Try
         Next
+        Const details As String = "RegID VARCHAR(140), ComName VARCHAR(100), RocNo VARCHAR(50), Add1 VARCHAR(100), Add2 VARCHAR(100), Add3 VARCHAR(100), Add4 VARCHAR(100), Tel VARCHAR(50), Fax VARCHAR(50), Email VARCHAR(100), Website VARCHAR(100), Name VARCHAR(100), Nature VARCHAR(100), DealerCode VARCHAR(50), DealerCmpName VARCHAR(100), DealerName VARCHAR(100), HardLockID VARCHAR(140), ActivationStatus VARCHAR(20), LicKey VARCHAR(140)"
         ExecRequestDb("LMS", "CREATE TABLE Security (CompanyCode VARCHAR(20), SecurityCode VARCHAR(20), UserID VARCHAR(50), Password VARCHAR(50))",
-                      "CREATE TABLE LicRequest (CompanyCode VARCHAR(20), RegID VARCHAR(140), ComName VARCHAR(100), DealerCode VARCHAR(50), HardLockID VARCHAR(140), ActivationStatus VARCHAR(20), LicKey VARCHAR(140))",
-                      "CREATE TABLE LicenseActivate (SecurityCode VARCHAR(20), UserID VARCHAR(50), RegID VARCHAR(140), CompanyName VARCHAR(100), HardLockStatus VARCHAR(20), ActivationStatus VARCHAR(20), LicKey VARCHAR(140), UsedStatus VARCHAR(20))")
+                      "CREATE TABLE LicRequest (CompanyCode VARCHAR(20), " & details & ")",
+                      "CREATE TABLE LicenseActivate (SecurityCode VARCHAR(20), UserID VARCHAR(50), CompanyName VARCHAR(100), HardLockStatus VARCHAR(20), UsedStatus VARCHAR(20), " & details & ")")
         ExecRequestDb("LMS", rows)
     End Sub
 
@@ -235,6 +239,25 @@ Public Class LmsTests
         MakeRequestDb("INSERT INTO Security VALUES ('C1', 'GOOD', 'U1', 'P1')", "INSERT INTO LicRequest (CompanyCode, RegID, ComName) VALUES ('C1', 'REG1', 'ACME')")
         Dim shown As List(Of String) = RunRequest(RequestFields.Concat({"SecurityCode", "GOOD"}).ToArray(), "btnActivate")
         Assert.Equal({KeyError(), "This License Code Not Exists"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub FormRequest_Activate_OneMatchingActivation_WritesRowsAndWaitsForApproval()
+        MakeRequestDb("INSERT INTO Security VALUES ('C1', 'GOOD', 'U1', 'P1')",
+                      "INSERT INTO LicRequest (CompanyCode, RegID, ComName, DealerCode) VALUES ('C1', 'REG1', 'OLD', 'S1')",
+                      "INSERT INTO LicenseActivate (SecurityCode, RegID, CompanyName) VALUES ('GOOD', 'S1', 'ACME')")
+        Dim shown As List(Of String) = RunRequest(RequestFields.Concat({"SecurityCode", "GOOD"}).ToArray(), "btnActivate")
+        Assert.Equal({KeyError()}, shown.Distinct())
+        Assert.Equal("Request not approval !", lastStatus)
+        Using cn As New SqlConnection(RequestDb)
+            cn.Open()
+            Dim written As New DataTable()
+            Call New SqlDataAdapter("SELECT ComName, DealerCode, HardLockStatus FROM LicenseActivate WHERE SecurityCode IS NULL", cn).Fill(written)
+            Assert.Equal({"ACME", "S1", "ACTIVATE"}, Assert.Single(written.Rows.Cast(Of DataRow)()).ItemArray)
+            Dim request As New DataTable()
+            Call New SqlDataAdapter("SELECT ComName, ActivationStatus FROM LicRequest", cn).Fill(request)
+            Assert.Equal({"ACME", "REQUEST"}, Assert.Single(request.Rows.Cast(Of DataRow)()).ItemArray)
+        End Using
     End Sub
 
 #End Region
