@@ -81,6 +81,7 @@ Partial Public Class FormActivation
     End Sub
 
     Private Sub buttonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonClose.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -96,6 +97,7 @@ Partial Public Class FormActivation
     Private Sub btnRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRequest.Click
         Dim frmRequest As New FormRequest
         frmRequest.ShowDialog()
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -122,6 +124,7 @@ Partial Public Class FormActivation
     Private Sub btnOnlineActivation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOnlineActivation.Click
         Dim formOnlAct As New FormOnlineActivation(LicenseAgent, LicenseManager)
         formOnlAct.ShowDialog()
+        formOnlAct.Dispose()
         ShowLicenseInfo()
 
     End Sub
@@ -178,6 +181,7 @@ Partial Public Class FormActivation
     Private Sub btnDeactivateProduct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeactivateProduct.Click
         Dim formPass As New FormPassword
         Dim nRes As DialogResult = formPass.ShowDialog()
+        formPass.Dispose()
         If (nRes = Windows.Forms.DialogResult.OK) Then
 
             LicenseManager.IsClickDeactivate = True

@@ -68,6 +68,7 @@ Public Class FormCoverActivation
     End Sub
 
     Private Sub buttonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonClose.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -164,6 +165,7 @@ Public Class FormCoverActivation
         ' The dialog closes only when activation succeeds. On failure it stays open for another
         ' try.
         If LicenseAgent.ActivateCoverLicense(FileNameEncrypt, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) Then
+            Me.Close()
             Me.Dispose()
         End If
 
@@ -186,6 +188,7 @@ Public Class FormCoverActivation
 
             'Licensing - Activate the Cover Key
             If LicenseAgent.ActivateCoverLicense(LicFile, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) Then
+                Me.Close()
                 Me.Dispose()                            '---------------------- Dispose the Form if the License is valid and success ----------------------------
             End If
         Catch ex As Exception

@@ -137,11 +137,13 @@ Public Class FormOnlineActivation
         End If
         GalleFen.SmartConnectionLib.Instance.SmartDynamicSQL.RemoveFile(str)
         If LicenseAgent.ActivateLicense(str, LicenseManager.SmartLicInfo.ProductName, LicenseManager, LicenseAgent) Then
+            Me.Close()
             Me.Dispose()
         End If
     End Sub
 
     Private Sub btncancel_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -168,7 +170,7 @@ Public Class FormOnlineActivation
             Next
         Catch
             MessageBox.Show("Error Connecting to Smart Activation Server." & vbCrLf & "Please Use Generate License Request File for License Activation.", "SMART Online Product Activation", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Dispose()
+            Close()
             Exit Sub
         End Try
 

@@ -8,6 +8,8 @@ Public Class FormRequest
         ' Mono's BindingSource drops a DataMember set before its data set holds the table, so it is set
         ' again here, now that LicenseInfo is there.
         bsLicenseDataSet.DataMember = "LicenseInfo"
+        ' Mono never validates the dealer fax box (CausesValidation off), so it writes its binding as it is typed.
+        TextBox1.DataBindings("Text").DataSourceUpdateMode = DataSourceUpdateMode.OnPropertyChanged
         license.CreateKc()
     End Sub
 
@@ -43,7 +45,7 @@ Public Class FormRequest
 
         ' For serial ABC and company SHOP this gives C:\SmartActivation\ABC-SHOP.xml, replacing
         ' any file of that name.
-        ListName = String.Format("{0}{1}{2}{3}{4}{5}", FileDirectory, "\", txtSerialNo.Text, "-", txtCompanyName.Text, ".xml")
+        ListName = IO.Path.Combine(FileDirectory, String.Format("{0}{1}{2}{3}", txtSerialNo.Text, "-", txtCompanyName.Text, ".xml"))
         LicenseDataSet.Tables(0).WriteXml(ListName)
     End Sub
 
@@ -57,6 +59,7 @@ Public Class FormRequest
             If MsgBox("License Request file generated to C:\SmartActivation folder. Do You Want to Open the File?", MsgBoxStyle.YesNo, "License Request File") = MsgBoxResult.Yes Then
                 System.Diagnostics.Process.Start(FileDirectory)
             End If
+            Me.Close()
             Me.Dispose()
         End If
     End Sub
@@ -87,6 +90,7 @@ Public Class FormRequest
     End Function
 
     Private Sub btncancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -64,6 +64,7 @@ Public Class SmartLicenseManager
         FSmartLicenseInfo.EldeNixWebSite = "http://www.vendor.example"
 
         FSmartLicenseInfo.ProductName = strModuleName
+        Dim freshInfo As SmartLicenseInfo = FSmartLicenseInfo.Clone()
         SmartLicenseInfoCol = New SmartLicenseInfoCollection
         For Each fi As System.IO.FileInfo In aryLicenseInfo
             Dim serialKey As String
@@ -77,6 +78,7 @@ Public Class SmartLicenseManager
                 ' carries on with its remaining files.
                 DownloadCorruptLicnesefile(serialKey, fi.FullName)
             Else
+                FSmartLicenseInfo = freshInfo.Clone()
                 If Validate_License(strKey) Then
                     SmartLicenseInfoCol.Add(FSmartLicenseInfo.Clone())
                 End If

@@ -80,6 +80,27 @@ Public Class BeldemexTests
         Assert.Equal("NEW", reader.ProductSerialKey)
     End Sub
 
+    <Fact> Public Sub FindLicenseByName_NewestFileGivesOnlyItsOwnFields()
+        ' The folder's scan order is the file system's, so the newer file takes each of the two names in turn.
+        For Each newer In {"TPA", "TPB"}
+            For Each serial In {"TPA", "TPB"}
+                Dim lic = NewLicence(serial, "TouchPOS:2")
+                lic.AcLicenseInfo.Rows(0)("CountryID") = "99"
+                If serial <> newer Then
+                    lic.AcLicenseInfo.Rows(0)("ActivateDate") = Today.AddYears(-1)
+                    lic.AcLicenseInfo.Rows(0)("CountryID") = "65"
+                    lic.AcLicenseInfo.Rows(0)("BlockMessage") = "old note"
+                    lic.AcLicenseInfoModuleD.Rows.Add("TouchPOS", "POS-CCTV Integration", "Y")
+                End If
+                Save(lic)
+            Next
+            RunDialogs(Sub() reader.FindLicenseByName("TouchPOS"))
+            Assert.Equal({newer, "", "", "False"}, {reader.ProductSerialKey, reader.ProductCountryName & "", reader.ProductBlockMessage & "", CStr(reader.POS_CCTV_Integration)})
+        Next
+        RunDialogs(Sub() reader.FindLicenseByName("I-Center"))
+        Assert.Equal("", reader.ProductSerialKey & "")
+    End Sub
+
     <Fact> Public Sub FindLicenseByName_DynaModAddsTheUsersOfEachEdition()
         Save(NewLicence("D1", "DynaMod-STD-Accounting:3", "DynaMod-PRO-Inventory:2", "SmartPOS:7"))
         RunDialogs(Sub() reader.FindLicenseByName("DynaMod"))
@@ -103,12 +124,17 @@ Public Class BeldemexTests
 #End Region
 
 #Region "Activation screen (AgentRegisterLicense)"
-    <Fact> Public Sub AgentRegisterLicense_ShowsTheLicenceRead()
+    <Fact> Public Sub AgentRegisterLicense_ShowsTheLicenceReadAndItsCloseButtonReturns()
         Save(NewLicence("S1", "SmartPOS:5"))
-        OnActivationScreen("SmartPOS", Sub(f)
-                                           Assert.Equal("SmartPOS - Product Activation", Ctl(f, "lblProductActivation").Text)
-                                           Assert.Equal({"S1", "No Cover Activation"}, {Ctl(f, "lblProductSerialKey").Text, Ctl(f, "lblCoverSerialKey").Text})
-                                       End Sub)
+        Using host As New Form()
+            host.Show()
+            OnActivationScreen("SmartPOS", Sub(f)
+                                               Assert.Equal("SmartPOS - Product Activation", Ctl(f, "lblProductActivation").Text)
+                                               Assert.Equal({"S1", "No Cover Activation"}, {Ctl(f, "lblProductSerialKey").Text, Ctl(f, "lblCoverSerialKey").Text})
+                                               Click(f, "buttonClose")
+                                           End Sub)
+            Assert.True(host.Enabled)                       ' the caller's window is usable again
+        End Using
     End Sub
 
     <Fact> Public Sub OfflineActivation_BlankFileNameIsRefused()
@@ -142,6 +168,7 @@ Public Class BeldemexTests
     <Fact> Public Sub DeactivateProductButton_PasswordIsRefusedAndNothingIsDeleted()
         Save(NewLicence("S1", "SmartPOS:5"))
         Dim result As DialogResult = DialogResult.None
+        Dim passwordForm As Form = Nothing
         OnActivationScreen("SmartPOS", Sub(f)
                                            Ctl(f, "btnDeactivateProduct").Visible = True      ' what Shift+F1 does
                                            Click(f, "btnDeactivateProduct")
@@ -150,8 +177,10 @@ Public Class BeldemexTests
                                                     Ctl(p, "txtPassword").Text = "admin"
                                                     Click(p, "btnOK")
                                                     result = p.DialogResult
+                                                    passwordForm = p
                                                 End Sub))
         Assert.Equal(DialogResult.Cancel, result)
+        Assert.True(passwordForm.IsDisposed)
         Assert.Contains("Invalid Password", Messages)
         Assert.True(File.Exists(licPath("S1")))
     End Sub
@@ -182,8 +211,13 @@ Public Class BeldemexTests
     End Sub
 
     <Fact> Public Sub OnlineActivation_EndsInTheServerErrorWithoutACrash()
-        OnActivationScreen("SmartPOS", Sub(f) Click(f, "btnOnlineActivation"))
+        Dim returned As Boolean
+        OnActivationScreen("SmartPOS", Sub(f)
+                                           Click(f, "btnOnlineActivation")
+                                           returned = f.Visible AndAlso f.Enabled
+                                       End Sub)
         Assert.Contains(Messages, Function(m) m.StartsWith("Error Connecting to Smart Activation Server."))
+        Assert.True(returned)
     End Sub
 
     <Fact> Public Sub CoverOnlineActivation_EndsInTheServerError()
@@ -207,14 +241,15 @@ Public Class BeldemexTests
     <Fact> Public Sub Request_WritesTheRequestXml()
         RunDialogs(Sub() Call New BELDEMEX.FormRequest().ShowDialog(),
                    Act(Of BELDEMEX.FormRequest)(Sub(f)
-                                                    For Each box In f.Controls.Find("GroupBox6", True).Concat(f.Controls.Find("GroupBox1", True)).SelectMany(Function(g) g.Controls.Cast(Of Control)()).Where(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox)
-                                                        box.Text = If(box.Name = "txtSerialNo", "S1", If(box.Name = "txtCompanyName", "Kedai", box.Name.Substring(3)))
-                                                        box.DataBindings(0).WriteValue()      ' as leaving the field does
+                                                    For Each box In f.Controls.Find("GroupBox6", True).Concat(f.Controls.Find("GroupBox1", True)).SelectMany(Function(g) g.Controls.Cast(Of Control)()).Where(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox).OrderBy(Function(c) c.Name <> "TextBox1")   ' dealer fax first, the other fields after it
+                                                        box.Focus()
+                                                        box.Text = If(box.Name = "txtSerialNo", "S1", If(box.Name = "txtCompanyName", "Kedai", box.Name.Substring(3).ToUpper()))
                                                     Next
+                                                    Ctl(f, "btnGenFile").Focus()                ' leaving the last field, as a click does
                                                     Click(f, "btnGenFile")
                                                 End Sub), DialogResult.No)
-        Dim row = XDocument.Load("C:\SmartActivation\S1-Kedai.xml").Root.Element("LicenseInfo")
-        Assert.Equal({"S1", "Kedai", "RocNo", "Add1", "DealerCompany"}, {"SerialKey", "CompanyName", "CompanyRoc", "Address1", "DealerCompany"}.Select(Function(n) row.Element(n).Value))
+        Dim row = XDocument.Parse(File.ReadAllText(Path.Combine("C:\SmartActivation", "S1-Kedai.xml"))).Root.Element("LicenseInfo")
+        Assert.Equal({"S1", "Kedai", "ROCNO", "ADD1", "DEALERCOMPANY", "TBOX1"}, {"SerialKey", "CompanyName", "CompanyRoc", "Address1", "DealerCompany", "DealerFax"}.Select(Function(n) row.Element(n).Value))
         Assert.NotNull(row.Element("RegKey"))
         Assert.NotNull(row.Element("SignatureID"))
     End Sub

@@ -66,13 +66,14 @@ Public Class LmsTests
     ''' <summary>Opens LMS FormRequest, fills fields and clicks button; returns the message texts.</summary>
     Private Shared Function RunRequest(fields As String(), button As String, Optional boxAnswer As DialogResult = DialogResult.OK) As List(Of String)
         Dim form As New LMS.FormRequest(0)
+        Dim status As Control = form.Controls.Find("StatusLabel", True)(0)
         RunDialogs(Sub()
                        form.Show()
                        Application.DoEvents()
                        Fill(form, fields)
                        Click(form, button)
                    End Sub, boxAnswer:=boxAnswer)
-        lastStatus = form.Controls.Find("StatusLabel", True)(0).Text
+        lastStatus = status.Text
         form.Dispose()
         Return Messages.ToList()
     End Function
