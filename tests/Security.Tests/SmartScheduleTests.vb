@@ -229,10 +229,29 @@ Public Class SmartScheduleTests
         Assert.Equal({"1000000"}, Jobs().Select(Function(r) r.JobCode.Trim()))
     End Sub
 
-    <Fact> Public Sub TimedRun_ChecksOnlyAtMinute0And30()
-        Dim minute As Integer = Date.Now.Minute
+    ''' <summary>tests/run runs this test alone under faketime, its clock started at 2026-12-16 09:59:55, and under
+    ''' LANG=en_GB.UTF-8 (day-first), as start-smartschedule runs the program.</summary>
+    <Fact, Trait("Clock", "2026-12-16")> Public Sub TimedRun_AtMinute0RunsTheDueJobsOnly()
+        f.ExecuteSQLStmt("Drop Table [SalesDB].[dbo].[Runs]")
+        f.ExecuteSQLStmt("Create Table [SalesDB].[dbo].[Runs](Job varchar(10))")
+        Const columns As String = "Insert Into ScheduleTime(JobCode, JobFunction, IsDaily, IsEveryHour, FixTime, EveryHour, DBName, JobDesc, LastRunDate) Values"
+        RunSql(columns & "('1000000', 'Insert Into [SalesDB].[dbo].[Runs] Values(''due'')', 'Y', 'Y', '00:00', '2', 'SalesDB', 'Every 2 hours', '2026-12-16 07:00') " &
+               columns & "('1000001', 'Insert Into [SalesDB].[dbo].[Runs] Values(''at 11'')', 'Y', 'N', '11:00', '0', 'SalesDB', 'At 11', '2026-12-01 11:00')")
+        Do While Date.Now < #12/16/2026 10:00:00 AM# AndAlso Date.Now > #12/16/2026 9:59:00 AM#
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.Equal({2026, 12, 16, 10, 0}, {Date.Now.Year, Date.Now.Month, Date.Now.Day, Date.Now.Hour, Date.Now.Minute})
         Invoke(f, "RunScheduleJob")
-        If Date.Now.Minute = minute Then Assert.Equal(minute Mod 30 = 0, Log().Contains("Check Schedule Status "))
+
+        Dim runs As New DataTable
+        Using da As New SqlDataAdapter("Select Job From [SalesDB].[dbo].[Runs]", f.connStr)
+            da.Fill(runs)
+        End Using
+        Assert.Equal({"due"}, runs.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        Assert.Equal({"Check Schedule Status ", "Complete Execute Every 2 hours for Database SalesDB"}, Log())
+        ' The stand-in's GetDate() keeps the real clock.
+        Assert.NotEqual(#12/16/2026 7:00:00 AM#, Jobs()(0).LastRunDate)
+        Assert.Equal(#12/1/2026 11:00:00 AM#, Jobs()(1).LastRunDate)
     End Sub
 
     <Fact> Public Sub TableAdapter_WritesEditsAndDeletes()
