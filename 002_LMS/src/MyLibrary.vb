@@ -13,7 +13,7 @@ Public Class MyLibrary
     Sub SetTextBoxBackColor(ByVal Page As Control, ByVal clr As Color)
         For Each ctrl As Control In Page.Controls
             If TypeOf (ctrl) Is TextBox Or TypeOf (ctrl) Is ComboBox Then
-                If ctrl.Tag.ToString = "Required" Then
+                If ctrl.Tag IsNot Nothing AndAlso ctrl.Tag.ToString = "Required" Then
                     ctrl.BackColor = clr
                 End If
             ElseIf TypeOf (ctrl) Is GroupBox Then
@@ -28,7 +28,7 @@ Public Class MyLibrary
                 Next
             Else
                 If ctrl.Controls.Count > 0 Then
-                    If ctrl.Tag.ToString = "Required" Then
+                    If ctrl.Tag IsNot Nothing AndAlso ctrl.Tag.ToString = "Required" Then
                         SetTextBoxBackColor(ctrl, clr)
                     End If
                 End If
@@ -68,7 +68,7 @@ Public Class MyLibrary
 
 
     ''' <summary>
-    ''' On any failure the exception message is returned in place of the Base64 result.
+    ''' On any failure Nothing is returned in place of the Base64 result.
     ''' </summary>
     Private Function EncryptData(ByVal plainText As String, ByVal key As String) As String
         Dim des As DESCryptoServiceProvider
@@ -106,8 +106,8 @@ Public Class MyLibrary
             'Convert the result from memory stream to string
             msg = Convert.ToBase64String(ms.ToArray)
         Catch ex As Exception
-            'Return error message
-            msg = ex.Message
+            'Return Nothing: the error message is no result
+            msg = Nothing
         End Try
 
         'Return the result
@@ -115,7 +115,7 @@ Public Class MyLibrary
     End Function
 
     ''' <summary>
-    ''' Needs the same 8-byte key used to encrypt; otherwise the padding check fails and the message
+    ''' Needs the same 8-byte key used to encrypt; otherwise the padding check fails and Nothing
     ''' is returned.
     ''' </summary>
     Private Function DecryptData(ByVal cipherText As String, ByVal key As String) As String
@@ -148,8 +148,8 @@ Public Class MyLibrary
             'Convert the result from memory stream to string
             msg = enc.GetString(ms.ToArray)
         Catch ex As Exception
-            'Return error message
-            msg = ex.Message
+            'Return Nothing: the error message is no result
+            msg = Nothing
         End Try
 
         'Return result

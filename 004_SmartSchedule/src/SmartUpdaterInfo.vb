@@ -81,6 +81,7 @@ Public Class SmartUpdaterInfo
             LProcess.Kill()
             ' Waits for each process to exit so none is still running when a new one is started.
             LProcess.WaitForExit()
+            LProcess.Dispose()
         Next
 
     End Sub

@@ -51,11 +51,12 @@ Public Class frmMain
         End If
 
         ' If the connection fails, Conn is not created and Add is disabled. The timer still starts
-        ' so later ticks can retry.
+        ' so later ticks can retry, and Add is enabled again once one connects.
         If TestConnection() Then
             CheckTable(connStr)
             Conn = New SqlConnection(connStr)
             RefreshScheduleList()
+            btnAdd.Enabled = True
         Else
             btnAdd.Enabled = False
         End If
@@ -108,6 +109,8 @@ Public Class frmMain
             End If
             cmd.ExecuteNonQuery()
         Catch ex As SqlException
+            Conn.Close()
+            Throw
         End Try
 
         Conn.Close()
@@ -127,6 +130,8 @@ Public Class frmMain
             End If
             cmd.ExecuteNonQuery()
         Catch ex As SqlException
+            Conn.Close()
+            Throw
         End Try
 
         Conn.Close()
@@ -252,111 +257,113 @@ Public Class frmMain
         End If
         ScheduleTimeBindingSource.MoveFirst()
 
-        For i = 0 To ScheduleTimeBindingSource.Count - 1
-            IsRunTask = "Y"
-            oDataRow = CType(CType(ScheduleTimeBindingSource.Item(i), DataRowView).Row, DataRow)
-            ' The first two characters of FixTime are the hour, so "09:00" gives 9. FixTime must
-            ' start with two digits.
-            sScHour = oDataRow.Item("FixTime").ToString().Substring(0, 2)
-            iScHour = CInt(sScHour)
-            bExecuteFlag = False
+        Try
+            For i = 0 To ScheduleTimeBindingSource.Count - 1
+                IsRunTask = "Y"
+                oDataRow = CType(CType(ScheduleTimeBindingSource.Item(i), DataRowView).Row, DataRow)
+                ' The first two characters of FixTime are the hour, so "09:00" gives 9. FixTime must
+                ' start with two digits.
+                sScHour = Strings.Left(oDataRow.Item("FixTime").ToString(), 2)
+                iScHour = CInt(sScHour)
+                bExecuteFlag = False
 
-            If oDataRow.Item("IsEveryHour").ToString = "Y" Then
-                sIsEveryHour = "N"
-                ' LastRunDate is cut to its calendar date so lenDate counts whole days up to
-                ' today. A null LastRunDate makes CDate throw here.
-                lastRunDate = DatePart("d", CDate(oDataRow.Item("LastRunDate"))).ToString & "/" & DatePart("m", CDate(oDataRow.Item("LastRunDate"))).ToString & "/" & DatePart("yyyy", CDate(oDataRow.Item("LastRunDate"))).ToString
+                If oDataRow.Item("IsEveryHour").ToString = "Y" Then
+                    sIsEveryHour = "N"
+                    ' LastRunDate is cut to its calendar date so lenDate counts whole days up to
+                    ' today. A null LastRunDate makes CDate throw here.
+                    lastRunDate = DatePart("d", CDate(oDataRow.Item("LastRunDate"))).ToString & "/" & DatePart("m", CDate(oDataRow.Item("LastRunDate"))).ToString & "/" & DatePart("yyyy", CDate(oDataRow.Item("LastRunDate"))).ToString
 
-                lenDate = DateDiff("d", CDate(Format(CDate(lastRunDate), "dd/MM/yyyy")), Today)
+                    lenDate = DateDiff("d", Date.ParseExact(lastRunDate, "d/M/yyyy", Globalization.CultureInfo.InvariantCulture), Today)
 
-                If lenDate > 0 Then
-                    ' Elapsed hours are taken as 24 per calendar day minus the last-run hour. Last
-                    ' run two days ago at 20:00 gives 48 - 20 = 28, which is due when EveryHour is
-                    ' 28 or less.
-                    If (lenDate * 24 - DatePart("h", CDate(oDataRow.Item("LastRunDate")))) >= CInt(oDataRow.Item("EveryHour")) Then
-                        sIsEveryHour = "Y"
-                    End If
-                ElseIf lenDate = 0 Then
-                    ' An EveryHour value below 1 is read as minutes times 100, so "0.30" means 30
-                    ' minutes, and only the minute parts of now and LastRunDate are compared.
-                    ' Whole values compare the hour parts instead.
-                    If CDec(oDataRow.Item("EveryHour")) < 1 Then
-                        If CDec(DatePart(DateInterval.Minute, Date.Now) - DatePart(DateInterval.Minute, CDate(oDataRow.Item("LastRunDate")))) >= CDec(oDataRow.Item("EveryHour")) * 100 Then
+                    If lenDate > 0 Then
+                        ' Elapsed hours are taken as 24 per calendar day plus the hour now minus the
+                        ' last-run hour. Last run two days ago at 20:00, now 10:00 gives 48 + 10 - 20
+                        ' = 38, which is due when EveryHour is 38 or less.
+                        If (lenDate * 24 + DatePart("h", Date.Now) - DatePart("h", CDate(oDataRow.Item("LastRunDate")))) >= CInt(oDataRow.Item("EveryHour")) Then
                             sIsEveryHour = "Y"
-                        Else
-                            ' At minute 0 the plain difference is negative, so the gap is counted
-                            ' to the top of the hour. Last run 10:30, now 11:00, EveryHour 0.30
-                            ' gives 60 - 30 = 30, which is due.
-                            If DatePart(DateInterval.Minute, Date.Now) = 0 Then
-                                If CDec(60 - DatePart(DateInterval.Minute, CDate(oDataRow.Item("LastRunDate")))) >= CDec(oDataRow.Item("EveryHour")) * 100 Then
-                                    sIsEveryHour = "Y"
+                        End If
+                    ElseIf lenDate = 0 Then
+                        ' An EveryHour value below 1 is read as minutes times 100, so "0.30" means 30
+                        ' minutes, counted from LastRunDate to now. Whole values compare the hour parts
+                        ' instead.
+                        If CDec(oDataRow.Item("EveryHour")) < 1 Then
+                            If CDec(DateDiff(DateInterval.Minute, CDate(oDataRow.Item("LastRunDate")), Date.Now)) >= CDec(oDataRow.Item("EveryHour")) * 100 Then
+                                sIsEveryHour = "Y"
+                            Else
+                                ' At minute 0 the gap is also counted to the top of the hour. Last run
+                                ' 10:30, now 11:00, EveryHour 0.30 gives 60 - 30 = 30, which is due.
+                                If DatePart(DateInterval.Minute, Date.Now) = 0 Then
+                                    If CDec(60 - DatePart(DateInterval.Minute, CDate(oDataRow.Item("LastRunDate")))) >= CDec(oDataRow.Item("EveryHour")) * 100 Then
+                                        sIsEveryHour = "Y"
+                                    End If
                                 End If
+
                             End If
 
+                        ElseIf (DatePart("h", Date.Now) - DatePart("h", CDate(oDataRow.Item("LastRunDate")))) >= CInt(oDataRow.Item("EveryHour")) Then
+                            sIsEveryHour = "Y"
                         End If
 
-                    ElseIf (DatePart("h", Date.Now) - DatePart("h", CDate(oDataRow.Item("LastRunDate")))) >= CInt(oDataRow.Item("EveryHour")) Then
-                        sIsEveryHour = "Y"
+
                     End If
 
+                    If sIsEveryHour = "Y" Then
+                        Try
+                            bExecuteFlag = True
+                            ' ExecuteSQLStmt passes a SqlException on, so a failed statement skips the
+                            ' LastRunDate update and is logged as an error.
+                            ExecuteSQLStmt(oDataRow.Item("JobFunction").ToString)
+                            ExecuteJobCodeStmt("Update [Master].[dbo].[ScheduleTime] Set LastRunDate=GetDate() Where JobCode=@JobCode", oDataRow.Item("JobCode").ToString)
+                            lstLog.Items.Add("[" & Date.Now.ToString & "] Complete Execute " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
+                        Catch ex As Exception
+                            lstLog.Items.Add("[" & Date.Now.ToString & "] Error Running Task " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
+                        End Try
+
+                    End If
+                ElseIf iScHour = iHour Then
+                    ' Only minutes 0 and 30 get this far, so a fixed-time job runs on the minute-0
+                    ' pass of its hour.
+                    If Not ((iMin = 15) Or (iMin = 30) Or (iMin = 45)) Then
+
+                        Try
+                            bExecuteFlag = True
+                            ExecuteSQLStmt(oDataRow.Item("JobFunction").ToString)
+                            ExecuteJobCodeStmt("Update [Master].[dbo].[ScheduleTime] Set LastRunDate=GetDate() Where JobCode=@JobCode", oDataRow.Item("JobCode").ToString)
+                            lstLog.Items.Add("[" & Date.Now.ToString & "] Complete Execute " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
+                        Catch ex As Exception
+                            lstLog.Items.Add("[" & Date.Now.ToString & "] Error Running Task " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
+                        End Try
+
+                    End If
 
                 End If
 
-                If sIsEveryHour = "Y" Then
-                    Try
-                        bExecuteFlag = True
-                        ' ExecuteSQLStmt catches SqlException itself, so a failed statement still
-                        ' reaches the LastRunDate update and the "Complete" log line.
-                        ExecuteSQLStmt(oDataRow.Item("JobFunction").ToString)
-                        ExecuteJobCodeStmt("Update [Master].[dbo].[ScheduleTime] Set LastRunDate=GetDate() Where JobCode=@JobCode", oDataRow.Item("JobCode").ToString)
-                        lstLog.Items.Add("[" & Date.Now.ToString & "] Complete Execute " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
-                    Catch ex As Exception
-                        lstLog.Items.Add("[" & Date.Now.ToString & "] Error Running Task " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
-                    End Try
 
-                End If
-            ElseIf iScHour = iHour Then
-                ' Only minutes 0 and 30 get this far, so a fixed-time job runs on the minute-0
-                ' pass of its hour.
-                If Not ((iMin = 15) Or (iMin = 30) Or (iMin = 45)) Then
+                ' A zip follows only a job that ran on this pass and whose JobFunction starts with
+                ' "Backup", compared case-sensitively.
+                If (Strings.Left(oDataRow.Item("JobFunction").ToString, 6) = "Backup") And bExecuteFlag = True Then
 
-                    Try
-                        bExecuteFlag = True
-                        ExecuteSQLStmt(oDataRow.Item("JobFunction").ToString)
-                        ExecuteJobCodeStmt("Update [Master].[dbo].[ScheduleTime] Set LastRunDate=GetDate() Where JobCode=@JobCode", oDataRow.Item("JobCode").ToString)
-                        lstLog.Items.Add("[" & Date.Now.ToString & "] Complete Execute " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
-                    Catch ex As Exception
-                        lstLog.Items.Add("[" & Date.Now.ToString & "] Error Running Task " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
-                    End Try
+                    If oDataRow.Item("ZipDB").ToString = "Y" Then
+                        ZipFileProcess(oDataRow.Item("BackupFileName").ToString, oDataRow.Item("JobDesc").ToString, oDataRow.Item("DelBackupFile").ToString)
+                    End If
 
                 End If
 
+            Next
+
+            ' Clearing the filter makes the grid show every job again.
+            ScheduleTimeBindingSource.Filter = ""
+
+            ' IsRunTask is "Y" here only if at least one row matched the filter. Only then is the list
+            ' reloaded to show the new LastRunDate values.
+            If IsRunTask = "Y" Then
+                RefreshScheduleList()
             End If
 
-
-            ' A zip follows only a job that ran on this pass and whose JobFunction starts with
-            ' "Backup", compared case-sensitively. JobFunction needs at least six characters for
-            ' this test.
-            If (oDataRow.Item("JobFunction").ToString.Substring(0, 6) = "Backup") And bExecuteFlag = True Then
-
-                If oDataRow.Item("ZipDB").ToString = "Y" Then
-                    ZipFileProcess(oDataRow.Item("BackupFileName").ToString, oDataRow.Item("JobDesc").ToString, oDataRow.Item("DelBackupFile").ToString)
-                End If
-
-            End If
-
-        Next
-
-        ' Clearing the filter makes the grid show every job again.
-        ScheduleTimeBindingSource.Filter = ""
-
-        ' IsRunTask is "Y" here only if at least one row matched the filter. Only then is the list
-        ' reloaded to show the new LastRunDate values.
-        If IsRunTask = "Y" Then
-            RefreshScheduleList()
-        End If
-
-        IsRunTask = "N"
+        Finally
+            ' An error in a row still ends the pass, so the next pass is not skipped.
+            IsRunTask = "N"
+        End Try
 
     End Sub
 
@@ -439,7 +446,7 @@ Public Class frmMain
             da.Dispose()
 
             If ds.Tables("tbObject").Rows.Count = 0 Then
-                sCreateTable = "Create Table ScheduleTime(JobCode CHAR(50),JobFunction Varchar(1000),Mon Varchar(1),Tue Varchar(1),Wed Varchar(1),Thu Varchar(1),Fri Varchar(1),Sat Varchar(1),Sun Varchar(1),FixTime varchar(10),EveryHour varchar(10),IsDaily varchar(1),IsEveryHour varchar(1),DBName varchar(50), JobDesc varchar(1000), LastRunDate DateTime)"
+                sCreateTable = "Create Table ScheduleTime(JobCode CHAR(50),JobFunction Varchar(1000),Mon Varchar(1),Tue Varchar(1),Wed Varchar(1),Thu Varchar(1),Fri Varchar(1),Sat Varchar(1),Sun Varchar(1),FixTime varchar(10),EveryHour varchar(10),IsDaily varchar(1),IsEveryHour varchar(1),DBName varchar(50), JobDesc varchar(1000), LastRunDate DateTime, ZipDB varchar(1), BackupFileName varchar(50), DelBackupFile varchar(1))"
                 myCmd = New SqlCommand(sCreateTable, myConn)
                 myConn.Open()
                 myCmd.ExecuteNonQuery()
@@ -493,7 +500,7 @@ Public Class frmMain
 
 
         Catch ex As SqlException
-
+            myConn.Close()
         End Try
 
     End Sub
@@ -508,7 +515,7 @@ Public Class frmMain
                 ExecuteSQLStmt(oDataRow.Item("JobFunction").ToString)
                 ' Here the zip runs before LastRunDate is stamped, the reverse of the scheduled
                 ' order, and only SqlException is caught.
-                If oDataRow.Item("JobFunction").ToString.Substring(0, 6) = "Backup" Then
+                If Strings.Left(oDataRow.Item("JobFunction").ToString, 6) = "Backup" Then
                     If oDataRow.Item("ZipDB").ToString = "Y" Then
                         ZipFileProcess(oDataRow.Item("BackupFileName").ToString, oDataRow.Item("JobDesc").ToString, oDataRow.Item("DelBackupFile").ToString)
                     End If

@@ -61,9 +61,9 @@ Public Class frmScheduleTask
 
         Else
             iDay = DatePart("d", Today)
-            sDay = iDay.ToString
+            sDay = iDay.ToString("00")
             iMonth = DatePart("m", Today)
-            sMonth = iMonth.ToString
+            sMonth = iMonth.ToString("00")
             iYear = DatePart("yyyy", Today)
             sYear = iYear.ToString
             BackupFileName = Trim(cboDBName.Text) & sDay & sMonth & sYear
@@ -301,6 +301,12 @@ Public Class frmScheduleTask
             sKeyCrtl = "N"
         End If
 
+    End Sub
+
+    Private Sub cboTimer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboTimer.KeyUp
+        If e.KeyCode = Keys.ControlKey Then
+            sKeyCrtl = "N"
+        End If
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

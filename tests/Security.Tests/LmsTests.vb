@@ -266,17 +266,21 @@ Public Class LmsTests
     <Fact>
     Public Sub MyLibrary_MarksAndChecksRequiredFields()
         Dim page As New Form()
-        Dim top As New TextBox With {.Tag = "", .Text = "x"}
+        Dim top As New TextBox With {.Text = "x"}      ' no Tag, like the panel below
         Dim box As New GroupBox()
         Dim required As New TextBox With {.Tag = "Required"}
         Dim other As New TextBox With {.Tag = ""}
         box.Controls.AddRange({required, other})
-        page.Controls.AddRange({top, box})
+        Dim panel As New Panel()
+        Dim inPanel As New TextBox With {.Tag = "Required", .Text = "z"}
+        panel.Controls.Add(inPanel)
+        page.Controls.AddRange({top, box, panel})
         Dim helper As New LMS.MyLibrary()
 
         helper.SetTextBoxBackColor(page, Color.Yellow)
         Assert.Equal(Color.Yellow, required.BackColor)
         Assert.NotEqual(Color.Yellow, other.BackColor)
+        Assert.NotEqual(Color.Yellow, inPanel.BackColor)     ' the panel itself is not tagged "Required"
 
         Dim filled As New List(Of Boolean)
         RunDialogs(Sub()

@@ -13,7 +13,7 @@ Public Class SmartScheduleTests
     Private Shared ReadOnly App As Assembly = GetType(frmMain).Assembly
     Private Shared ReadOnly Settings As ApplicationSettingsBase = CType(App.GetType("SmartSchedule.My.MySettings").GetProperty("Default", Flags).GetValue(Nothing), ApplicationSettingsBase)
     Private ReadOnly BackupDir As String
-    Private ReadOnly BackupName As String = "SalesDB" & Today.Day & Today.Month & Today.Year
+    Private ReadOnly BackupName As String = "SalesDB" & Today.ToString("ddMMyyyy")
     Private ReadOnly f As frmMain
 
     Public Sub New()
@@ -22,8 +22,7 @@ Public Class SmartScheduleTests
         Directory.CreateDirectory(BackupDir)
         Directory.SetCurrentDirectory(dir)
         f = NewMain()
-        f.ExecuteSQLStmt("Create Database SalesDB")     ' fails quietly once it exists
-        f.ExecuteSQLStmt("Drop Table ScheduleTime")
+        Quietly("Create Database SalesDB", "Drop Table ScheduleTime")     ' it exists / it doesn't
         f.CheckTable(f.connStr)
         f.CheckTable(f.connStr)
         f.Conn = New SqlConnection(f.connStr)
@@ -115,6 +114,15 @@ Public Class SmartScheduleTests
         Return t.Rows.Count
     End Function
 
+    Private Sub Quietly(ParamArray sql() As String)
+        For Each s As String In sql
+            Try
+                f.ExecuteSQLStmt(s)
+            Catch ex As SqlException
+            End Try
+        Next
+    End Sub
+
     Private Sub RunSql(sql As String)
         f.ExecuteSQLStmt(sql)
         f.RefreshScheduleList()
@@ -141,9 +149,10 @@ Public Class SmartScheduleTests
     <Fact> Public Sub CheckTable_CreatesTheTableThenAddsLaterColumns()
         f.ExecuteSQLStmt("Drop Table ScheduleTime")
         f.CheckTable(f.connStr)
-        RunSql("Insert Into ScheduleTime(JobCode, JobFunction) Values('1000000', 'a')")
-        Assert.Equal(16, Columns())
+        Assert.Equal(19, Columns())
 
+        f.ExecuteSQLStmt("Drop Table ScheduleTime")
+        f.ExecuteSQLStmt("Create Table ScheduleTime(JobCode CHAR(50), JobFunction Varchar(1000)) Insert Into ScheduleTime(JobCode, JobFunction) Values('1000000', 'a')")
         f.CheckTable(f.connStr)
         f.RefreshScheduleList()
         Assert.Equal(19, Columns())
@@ -216,7 +225,7 @@ Public Class SmartScheduleTests
 
     <Fact> Public Sub Execute_LogsAZipFailure()
         AddTask(Sub(w) BackupJob(w, "chkZip"))
-        Directory.Delete(BackupDir)
+        Directory.CreateDirectory(Path.Combine(BackupDir, BackupName & ".zip"))      ' the zip can't be written
         Invoke(f, "btnExecute_Click")
         Assert.StartsWith("Error Zip Backup File. ", Log()(1))
         Assert.Equal("Complete Task.", Log().Last())
@@ -230,28 +239,37 @@ Public Class SmartScheduleTests
     End Sub
 
     ''' <summary>tests/run runs this test alone under faketime, its clock started at 2026-12-16 09:59:55, and under
-    ''' LANG=en_GB.UTF-8 (day-first), as start-smartschedule runs the program.</summary>
+    ''' LANG=en_US.UTF-8 (month-first).</summary>
     <Fact, Trait("Clock", "2026-12-16")> Public Sub TimedRun_AtMinute0RunsTheDueJobsOnly()
-        f.ExecuteSQLStmt("Drop Table [SalesDB].[dbo].[Runs]")
+        Quietly("Drop Table [SalesDB].[dbo].[Runs]")
         f.ExecuteSQLStmt("Create Table [SalesDB].[dbo].[Runs](Job varchar(10))")
         Const columns As String = "Insert Into ScheduleTime(JobCode, JobFunction, IsDaily, IsEveryHour, FixTime, EveryHour, DBName, JobDesc, LastRunDate) Values"
-        RunSql(columns & "('1000000', 'Insert Into [SalesDB].[dbo].[Runs] Values(''due'')', 'Y', 'Y', '00:00', '2', 'SalesDB', 'Every 2 hours', '2026-12-16 07:00') " &
-               columns & "('1000001', 'Insert Into [SalesDB].[dbo].[Runs] Values(''at 11'')', 'Y', 'N', '11:00', '0', 'SalesDB', 'At 11', '2026-12-01 11:00')")
+        RunSql(columns & "('0999999', 'Insert Into [SalesDB].[dbo].[Runs] Values(''never'')', 'Y', 'Y', '00:00', '2', 'SalesDB', 'Not run yet', Null) " &
+               columns & "('1000000', 'Insert Into [SalesDB].[dbo].[Runs] Values(''due'')', 'Y', 'Y', '00:00', '2', 'SalesDB', 'Every 2 hours', '2026-12-16 07:00') " &
+               columns & "('1000001', 'Insert Into [SalesDB].[dbo].[Runs] Values(''at 11'')', 'Y', 'N', '11:00', '0', 'SalesDB', 'At 11', '2026-12-01 11:00') " &
+               columns & "('1000002', 'Insert Into [SalesDB].[dbo].[Runs] Values(''12h'')', 'Y', 'Y', '00:00', '12', 'SalesDB', 'Every 12 hours', '2026-12-15 20:00') " &
+               columns & "('1000003', 'Insert Into [SalesDB].[dbo].[Runs] Values(''30min'')', 'Y', 'Y', '00:00', '0.3', 'SalesDB', 'Every 1/2 hour', '2026-12-16 08:31') " &
+               columns & "('1000004', 'Insert Into [SalesDB].[dbo].[NoTable] Values(1)', 'Y', 'Y', '00:00', '2', 'SalesDB', 'Failing', '2026-12-16 07:00')")
         Do While Date.Now < #12/16/2026 10:00:00 AM# AndAlso Date.Now > #12/16/2026 9:59:00 AM#
             Threading.Thread.Sleep(100)
         Loop
         Assert.Equal({2026, 12, 16, 10, 0}, {Date.Now.Year, Date.Now.Month, Date.Now.Day, Date.Now.Hour, Date.Now.Minute})
+        ' A row without LastRunDate ends the pass with an error; the next pass still runs.
+        Assert.Throws(Of TargetInvocationException)(Sub() Invoke(f, "RunScheduleJob"))
+        RunSql("Delete From ScheduleTime Where JobCode = '0999999'")
         Invoke(f, "RunScheduleJob")
 
         Dim runs As New DataTable
         Using da As New SqlDataAdapter("Select Job From [SalesDB].[dbo].[Runs]", f.connStr)
             da.Fill(runs)
         End Using
-        Assert.Equal({"due"}, runs.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
-        Assert.Equal({"Check Schedule Status ", "Complete Execute Every 2 hours for Database SalesDB"}, Log())
+        Assert.Equal({"due", "12h", "30min"}, runs.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        Assert.Equal({"Check Schedule Status ", "Check Schedule Status ", "Complete Execute Every 2 hours for Database SalesDB",
+                      "Complete Execute Every 12 hours for Database SalesDB", "Complete Execute Every 1/2 hour for Database SalesDB",
+                      "Error Running Task Failing for Database SalesDB"}, Log())
         ' The stand-in's GetDate() keeps the real clock.
         Assert.NotEqual(#12/16/2026 7:00:00 AM#, Jobs()(0).LastRunDate)
-        Assert.Equal(#12/1/2026 11:00:00 AM#, Jobs()(1).LastRunDate)
+        Assert.Equal({#12/1/2026 11:00:00 AM#, #12/16/2026 7:00:00 AM#}, {Jobs()(1).LastRunDate, Jobs()(4).LastRunDate})
     End Sub
 
     <Fact> Public Sub TableAdapter_WritesEditsAndDeletes()
