@@ -28,7 +28,7 @@ public class EldeNixStringCollection : System.Collections.Specialized.StringColl
 			{
 				Clear();
 
-                string[] a = value.Split();
+                string[] a = value.Split('\n');
 				AddRange(a);
 			}
 

@@ -72,6 +72,10 @@ namespace GalleFen
         /// <param name="strConnectionString">NA</param>
         public static void ReInitInstance(String strConnectionString)
         {
+            if (FInstance != null && FInstance.SmartSQLClientConnection != null)
+            {
+                FInstance.SmartSQLClientConnection.Dispose();
+            }
             FInstance = new SmartSQLClient(strConnectionString);
         }
 
@@ -80,6 +84,10 @@ namespace GalleFen
         /// </summary>
         public static void ReInitInstance()
         {
+            if (FInstance != null && FInstance.SmartSQLClientConnection != null)
+            {
+                FInstance.SmartSQLClientConnection.Dispose();
+            }
             FInstance = new SmartSQLClient(SmartClientEmbeddedDB.Instance().retrievePOSConnectionString());
         }
 
@@ -185,7 +193,7 @@ namespace GalleFen
             using (SqlCommand cmd = new SqlCommand())
             {
                 cmd.Connection = this.SmartSQLClientConnection;
-                cmd.CommandText = "Select DownCounter From SysSetting NOLOCK";
+                cmd.CommandText = "Select DownCounter From SysSetting WITH (NOLOCK)";
                 CounterDown = Convert.ToString(cmd.ExecuteScalar());
             }
             return CounterDown;
@@ -218,10 +226,14 @@ namespace GalleFen
             sCom = new SmartCommand("Select AcCompanyID From AcLocation WITH (NOLOCK) WHERE AcLocationID = @AcLocationID#s");
             sCom.SetParameter("AcLocationID", GetPOSCounterUpload());
             dt = sCom.ExecuteDataTable(ref arListError);
+            if (arListError.Count > 0)
+            {
+                throw new EldeNixException(arListError.Text);
+            }
 
             string Counter;
 
-            Counter = sCom.ExecuteDataTable(ref arListError).Rows[0][0].ToString();
+            Counter = dt.Rows.Count > 0 ? dt.Rows[0][0].ToString() : "";
 
             return Counter;
         }

@@ -20,6 +20,7 @@ namespace GalleFen
         private String FGeneratedScript;
         private char FStartChar;
         private char FEndChar;
+        private int FReplaceFrom;
 
         /// <summary>
         /// Get or Set the Data Table
@@ -178,7 +179,7 @@ namespace GalleFen
 
             try
             {
-                for (x = 0; x <= lenSQL - 1; x++)
+                for (x = FReplaceFrom; x <= lenSQL - 1; x++)
                 {
                     if (strSQL.Substring(x, 1) == StartChar.ToString())
                     {
@@ -207,6 +208,7 @@ namespace GalleFen
                             {
                                 GeneratedScript = GeneratedScript.Insert(char2Pos + 2, foundRows[0]["Value"].ToString());
                                 GeneratedScript = GeneratedScript.Remove(char1Pos, (char2Pos - char1Pos) + 2);
+                                FReplaceFrom = char1Pos + foundRows[0]["Value"].ToString().Length;
                                 return;
                             }
                         }
@@ -396,7 +398,7 @@ namespace GalleFen
                     }
                     else if (ParamType == "n" || ParamType == "N")
                     {
-                        foundRows[0]["value"] = ParamValue;
+                        foundRows[0]["value"] = ParamValue.ToString(CultureInfo.InvariantCulture);
                         return;
                     }
                     else if (ParamType == "d" || ParamType == "D")
@@ -433,6 +435,7 @@ namespace GalleFen
         public String GenerateScript(String sqlstr)
         {
             GeneratedScript = sqlstr;
+            FReplaceFrom = 0;
             try
             {
                 foreach (DataRow dr in DtParameter.Rows)

@@ -73,6 +73,10 @@ namespace GalleFen
         /// <param name="strConnectionString">NA</param>
         public static void ReInitInstance(String strConnectionString)
         {
+            if (FInstance != null && FInstance.SmartSQLClientConnection != null)
+            {
+                FInstance.SmartSQLClientConnection.Dispose();
+            }
             FInstance = new SmartSQLClientStock(strConnectionString);
         }
 
@@ -81,6 +85,10 @@ namespace GalleFen
         /// </summary>
         public static void ReInitInstance()
         {
+            if (FInstance != null && FInstance.SmartSQLClientConnection != null)
+            {
+                FInstance.SmartSQLClientConnection.Dispose();
+            }
             FInstance = new SmartSQLClientStock(SmartClientEmbeddedDB.Instance().retrievePOSConnectionString());
         }
 
@@ -159,7 +167,7 @@ namespace GalleFen
             using (SqlCommand cmd = new SqlCommand())
             {
                 cmd.Connection = this.SmartSQLClientConnection;
-                cmd.CommandText = "Select DownCounter From SysSetting NOLOCK";
+                cmd.CommandText = "Select DownCounter From SysSetting WITH (NOLOCK)";
                 CounterDown = Convert.ToString(cmd.ExecuteScalar());
             }
             return CounterDown;
@@ -174,7 +182,7 @@ namespace GalleFen
             using (SqlCommand cmd = new SqlCommand())
             {
                 cmd.Connection = this.SmartSQLClientConnection;
-                cmd.CommandText = "Select UpCounter From SysSetting NOLOCK";
+                cmd.CommandText = "Select UpCounter From SysSetting WITH (NOLOCK)";
                 Counter = Convert.ToString(cmd.ExecuteScalar());
             }
             return Counter;

@@ -39,6 +39,7 @@ namespace GalleFen
 
         private char FStartChar;
         private char FEndChar;
+        private int FReplaceFrom;
         private DataTable FDtParameter;
         public DataTable DtParameter
         {
@@ -158,7 +159,7 @@ namespace GalleFen
 
             try                
             {
-                for (i = 0; i <= (strLen - 1); i++)
+                for (i = FReplaceFrom; i <= (strLen - 1); i++)
                 {                   
                     if (strSQL.Substring(i, 1) == Convert.ToString(StartChar))
                     {
@@ -197,6 +198,7 @@ namespace GalleFen
                             {
                                 GeneratedScript = GeneratedScript.Insert((ParamEndPosition + 2), Convert.ToString(TargetData[0]["Value"]));
                                 GeneratedScript = GeneratedScript.Remove(ParamStartPosition, ((ParamEndPosition - ParamStartPosition) + 2));
+                                FReplaceFrom = ParamStartPosition + Convert.ToString(TargetData[0]["Value"]).Length;
                                 return;
                             }
                          
@@ -218,7 +220,8 @@ namespace GalleFen
             
             try
             {
-                if (ParamValue == null)
+                bool bIsNull = ParamValue == null;
+                if (bIsNull)
                 {
                     ParamValue = "NULL";
                 }
@@ -233,7 +236,7 @@ namespace GalleFen
                     {
                         case "s":
                         case "S":
-                            TargetData[0]["value"] = string.Format("'{0}'", ReplaceStr); break;
+                            TargetData[0]["value"] = bIsNull ? "NULL" : string.Format("'{0}'", ReplaceStr); break;
                         case "n":
                         case "N":
                             {
@@ -255,7 +258,7 @@ namespace GalleFen
                         case "d":
                         case "D":
                             {
-                                if (ReplaceStr == string.Empty)
+                                if (bIsNull || ReplaceStr == string.Empty)
                                 {
                                     TargetData[0]["value"] = "NULL";
                                 }
@@ -270,7 +273,7 @@ namespace GalleFen
                         case "t":
                         case "T":
                             {
-                                if (ReplaceStr == string.Empty)
+                                if (bIsNull || ReplaceStr == string.Empty)
                                 {
                                     TargetData[0]["value"] = "NULL";
                                 }
@@ -282,7 +285,7 @@ namespace GalleFen
                                 }
                                 break;
                             }
-                        default: TargetData[0]["value"] = string.Format("'{0}'", ReplaceStr); break;
+                        default: TargetData[0]["value"] = bIsNull ? "NULL" : string.Format("'{0}'", ReplaceStr); break;
                     }
                 }
                 else
@@ -397,7 +400,7 @@ namespace GalleFen
                             TargetData[0]["value"] = string.Format("'{0}'", ParamValue); break;
                         case "n":
                         case "N":
-                            TargetData[0]["value"] = ParamValue; break;
+                            TargetData[0]["value"] = ParamValue.ToString(CultureInfo.InvariantCulture); break;
                         case "d":
                         case "D":
                             TargetData[0]["value"] = string.Format("'{0}'", ParamValue.ToString("yyyy-MM-dd")); break;
@@ -423,6 +426,7 @@ namespace GalleFen
         {
             
             GeneratedScript = sqlstr;
+            FReplaceFrom = 0;
             try
             {                
                 foreach (DataRow row in DtParameter.Rows)
@@ -637,6 +641,9 @@ namespace GalleFen
                     else
                     {
                     FSmartClientChannel.TargetUrl=sTargetURL;
+                    FInstance.ServerURL=sTargetURL;
+                    FInstance.ServiceName=sServiceName;
+                    FInstance.SmartRemoteService.ServiceName=sServiceName;
                     }
                     return FInstance;
                 }        

@@ -1,4 +1,5 @@
 using System.Data;
+using System.Globalization;
 using Xunit;
 
 namespace GalleFen.Tests
@@ -11,14 +12,32 @@ namespace GalleFen.Tests
             var cmd = new SmartCommand("Update T Set Name = @Name#s, Qty = @Qty#n, Day = @Day#d, At = @At#t");
             Dialogs.Run(() =>
             {
-                cmd.SetParameter("Name", "O'Brien");
+                cmd.SetParameter("Name", "O'Brien @Qty#n");
                 cmd.SetParameter("Qty", "12.5");
                 cmd.SetParameter("Day", "2024-03-05 10:00");
                 cmd.SetParameter("At", "2024-03-05 14:30:15");
             });
             Assert.Empty(Dialogs.Messages);
-            Assert.Equal("Update T Set Name = 'O''Brien', Qty = 12.5, Day = '2024-03-05', At = '2024-03-05 14:30:15'",
+            Assert.Equal("Update T Set Name = 'O''Brien @Qty#n', Qty = 12.5, Day = '2024-03-05', At = '2024-03-05 14:30:15'",
                 cmd.GenerateScript(cmd.SQL));
+
+            // A null string is a database null; a double is written with a decimal point under a decimal-comma culture.
+            CultureInfo culture = CultureInfo.CurrentCulture;
+            CultureInfo.CurrentCulture = new CultureInfo("de-DE");
+            try
+            {
+                var comma = new SmartCommand("Select @Name#s, @Qty#n");
+                Dialogs.Run(() =>
+                {
+                    comma.SetParameter("Name", (string)null);
+                    comma.SetParameter("Qty", 12.5);
+                });
+                Assert.Equal("Select NULL, 12.5", comma.GenerateScript(comma.SQL));
+            }
+            finally
+            {
+                CultureInfo.CurrentCulture = culture;
+            }
         }
 
         [Fact]

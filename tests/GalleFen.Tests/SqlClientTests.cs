@@ -1,6 +1,7 @@
 using System;
 using System.Data;
 using System.Data.SqlClient;
+using System.Globalization;
 using System.IO;
 using Xunit;
 
@@ -50,6 +51,9 @@ namespace GalleFen.Tests
             EldeNixErrMsgList errors = client.ExecuteNonQuery("UPDATE NoSuchTable SET X = 1");
             Assert.Single(errors);
             Assert.Contains("Invalid object name 'NoSuchTable'", errors[0]);
+
+            // The company counter is read through SmartCommand, whose app server is unreachable here.
+            Assert.StartsWith("DBGetTableFromSQL Exception", Assert.Throws<EldeNixException>(() => client.GetPOSCounterCompanyUpload()).Message);
         }
 
         [Fact]
@@ -66,7 +70,9 @@ namespace GalleFen.Tests
                 Assert.Equal("U042", stock.GetPOSCounterUpload());
                 Assert.Empty(stock.ExecuteNonQuery(new SqlCommand("UPDATE SysSetting SET UpCounter = 'U043'")));
                 Assert.Equal("U043", stock.GetPOSCounterUpload());
-                Assert.Contains("Incorrect syntax", stock.ExecuteNonQuery("UPDTE SysSetting").Text);
+                EldeNixErrMsgList syntax = stock.ExecuteNonQuery("UPDTE SysSetting");
+                Assert.Contains("Incorrect syntax", syntax.Text);
+                Assert.Equal(syntax.Text, new EldeNixErrMsgList { Text = syntax.Text }.Text);
             }
             finally
             {
@@ -94,7 +100,7 @@ namespace GalleFen.Tests
         {
             Pos.Prepare("PosCommand");
             var update = new SmartSQLClientCommand("UPDATE SysSetting SET DownCounter = @Down#s WHERE UpCounter = @Up#s");
-            update.SetParameter("Down", "D'9");
+            update.SetParameter("Down", "D'9 @Up#s");
             update.SetParameter("Up", "U042");
             update.ExecuteNonQueryCommand();
 
@@ -103,11 +109,24 @@ namespace GalleFen.Tests
             var errors = new EldeNixErrMsgList();
             DataTable table = select.ExecuteDataTable(ref errors);
             Assert.Empty(errors);
-            Assert.Equal("D'9", table.Rows[0][0]);
+            Assert.Equal("D'9 @Up#s", table.Rows[0][0]);
 
             DataTable none = new SmartSQLClientCommand("SELECT * FROM NoSuchTable").ExecuteDataTable(ref errors);
             Assert.Null(none);
             Assert.StartsWith("ExecuteDataTable Exception with message: Invalid object name", errors[0]);
+
+            CultureInfo culture = CultureInfo.CurrentCulture;
+            CultureInfo.CurrentCulture = new CultureInfo("de-DE");
+            try
+            {
+                var half = new SmartSQLClientCommand("SELECT @Half#n");
+                half.SetParameter("Half", 0.5);
+                Assert.Equal("SELECT 0.5", half.GenerateScript(half.SQL));
+            }
+            finally
+            {
+                CultureInfo.CurrentCulture = culture;
+            }
         }
     }
 }
