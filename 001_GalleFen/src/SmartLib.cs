@@ -96,7 +96,9 @@ namespace GalleFen {
 		public static void DBMakeGridViewCaptionAsColumnName(ref GridView gv, ref DataTable dt) {
 			
 			foreach (DataColumn c in dt.Columns) {
-				gv.Columns[c.ColumnName].Caption = c.ColumnName;
+				if (gv.Columns[c.ColumnName] != null) {
+					gv.Columns[c.ColumnName].Caption = c.ColumnName;
+				}
 			}
 		}
 

@@ -1646,7 +1646,6 @@ namespace GalleFen
 			if (!this.FIsDatabaseListGenerated)
 			{
 				this.generateSQLServerDatabasesList();
-				this.FIsDatabaseListGenerated = true;
 			}
 		}
 
@@ -1702,6 +1701,10 @@ namespace GalleFen
 					this.getYNFromBoolean(this.chkNoLoginRequired.CheckState != CheckState.Unchecked), this.buildConnectionString());
 				MessageBox.Show("Connection information saved.", "Save Record",
 					MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
+			}
+			else
+			{
+				this.DialogResult = DialogResult.None;
 			}
 		}
 

@@ -40,11 +40,17 @@ namespace GalleFen.Tests
                     Assert.False(Find<CheckEdit>(saved, "chkNoLoginRequired").Checked);
                 }
 
-                using (SmartROConnectionDialog dialog = Open("PosDialog"))
+                using (SmartROConnectionDialog dialog = Open("PosDialog", "wrong"))
                 {
+                    Dialogs.Run(() => Find<SimpleButton>(dialog, "btnOK").PerformClick());
+                    Assert.Contains("Login failed for user 'pos'", Dialogs.Messages.Last());
+                    Assert.Equal(DialogResult.None, dialog.DialogResult);
+
+                    Find<TextEdit>(dialog, "txtPassword").EditValue = Pos.Password;
                     SmartSQLClient.ReInitInstance(Pos.ConnectionString("master"));
                     Dialogs.Run(() => Find<SimpleButton>(dialog, "btnOK").PerformClick());
                     Assert.Equal(new[] { "Success to connect to database: PosDialog", "Connection information saved." }, Dialogs.Messages);
+                    Assert.Equal(DialogResult.OK, dialog.DialogResult);
                     Assert.Equal("U042", SmartSQLClient.Instance().GetPOSCounterUpload());
                 }
 
@@ -66,9 +72,13 @@ namespace GalleFen.Tests
         public void DatabaseButton_ListsTheServersDatabasesOrTheError()
         {
             Pos.Prepare("PosList");
-            using (SmartROConnectionDialog dialog = Open(""))
+            using (SmartROConnectionDialog dialog = Open("", "wrong"))
             {
                 ComboBoxEdit database = Find<ComboBoxEdit>(dialog, "cboDatabase");
+                Dialogs.Run(() => database.PerformClick(database.Properties.Buttons[0]));
+                Assert.Contains("Login failed for user 'pos'.", Assert.Single(Dialogs.Messages));
+
+                Find<TextEdit>(dialog, "txtPassword").EditValue = Pos.Password;
                 Dialogs.Run(() => database.PerformClick(database.Properties.Buttons[0]));
                 Assert.Empty(Dialogs.Messages);
                 Assert.Contains("master", database.Properties.Items.Cast<object>());
