@@ -1507,7 +1507,6 @@ namespace GalleFen
 
 		public string buildConnectionString()
 		{
-			string functionReturnValue = string.Empty;
 			SqlConnectionStringBuilder builder = new SqlConnectionStringBuilder();
 			builder.DataSource = this.cboServerName.Text;
 			builder.InitialCatalog = this.cboDatabase.Text;
@@ -1526,15 +1525,12 @@ namespace GalleFen
 				builder.AsynchronousProcessing = true;
 				this.FConParameters = "";
 			}
-			functionReturnValue = builder.ConnectionString;
-			return functionReturnValue;
+			return builder.ConnectionString;
 		}
 
 		private void generateSQLServerInstance()
 		{
-			System.Data.DataTable dataTable;
-			System.Data.Sql.SqlDataSourceEnumerator instance = System.Data.Sql.SqlDataSourceEnumerator.Instance;
-			dataTable = instance.GetDataSources();
+			System.Data.DataTable dataTable = System.Data.Sql.SqlDataSourceEnumerator.Instance.GetDataSources();
 
 			this.cboServerName.Properties.Items.Clear();
 			foreach (DataRow dataRow in dataTable.Rows)
@@ -1580,15 +1576,13 @@ namespace GalleFen
 					SqlDataReader sqlDataReader = sqlCommand.ExecuteReader();
 					while (sqlDataReader.Read())
 					{
-						this.cboDatabase.Properties.Items.Add(RuntimeHelpers.GetObjectValue(sqlDataReader[0]));
+						this.cboDatabase.Properties.Items.Add(sqlDataReader[0]);
 					}
 
 					this.FIsDatabaseListGenerated = true;
 				}
-				catch (Exception objException)
+				catch (Exception objEx)
 				{
-					Exception objEx = objException;
-
 					this.FIsDatabaseListGenerated = false;
 					MessageBox.Show(objEx.Message);
 				}
@@ -1622,10 +1616,8 @@ namespace GalleFen
 
 					return true;
 				}
-				catch (Exception objException)
+				catch (Exception objEx)
 				{
-					Exception objEx = objException;
-
 					MessageBox.Show(objEx.Message, "Test Connection");
 					return false;
 				}

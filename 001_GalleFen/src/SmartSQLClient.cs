@@ -220,7 +220,7 @@ namespace GalleFen
         public String GetPOSCounterCompanyUpload()
         {
             SmartCommand sCom;
-            DataTable dt; ;
+            DataTable dt;
             EldeNixErrMsgList arListError = new EldeNixErrMsgList();
 
             sCom = new SmartCommand("Select AcCompanyID From AcLocation WITH (NOLOCK) WHERE AcLocationID = @AcLocationID#s");

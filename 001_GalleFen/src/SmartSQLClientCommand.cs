@@ -91,10 +91,9 @@ namespace GalleFen
             EndChar = '#';
 
             DtParameter = new DataTable("sqlParameter");
-            DataTable tempDt = DtParameter;
-            tempDt.Columns.Add("ParameterName", typeof(string));
-            tempDt.Columns.Add("Type", typeof(char));
-            tempDt.Columns.Add("Value", typeof(string));
+            DtParameter.Columns.Add("ParameterName", typeof(string));
+            DtParameter.Columns.Add("Type", typeof(char));
+            DtParameter.Columns.Add("Value", typeof(string));
             SQL = sSql;
         }
 
@@ -238,32 +237,32 @@ namespace GalleFen
                     String ParamType = foundRows[0]["Type"].ToString();
                     if (ParamType == "s" || ParamType == "S")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", _value);
+                        foundRows[0]["value"] = String.Format("'{0}'", _value);
                         return;
                     }
                     else if (ParamType == "n" || ParamType == "N")
                     {
                         decimal numValue = Decimal.Parse(ParamValue, NumberStyles.Float, CultureInfo.InvariantCulture);
-                        foundRows[0]["value"] = (String)numValue.ToString(CultureInfo.InvariantCulture);
+                        foundRows[0]["value"] = numValue.ToString(CultureInfo.InvariantCulture);
                         return;
                     }
                     else if (ParamType == "d" || ParamType == "D")
                     {
                         DateTime myDate = new DateTime();
                         myDate = DateTime.Parse(_value);
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", myDate.ToString("yyyy-MM-dd"));
+                        foundRows[0]["value"] = String.Format("'{0}'", myDate.ToString("yyyy-MM-dd"));
                         return;
                     }
                     else if (ParamType == "t" || ParamType == "T")
                     {
                         DateTime myDate = new DateTime();
                         myDate = DateTime.Parse(_value);
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", myDate.ToString("yyyy-MM-dd HH:mm:ss"));
+                        foundRows[0]["value"] = String.Format("'{0}'", myDate.ToString("yyyy-MM-dd HH:mm:ss"));
                         return;
                     }
                     else
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", _value);
+                        foundRows[0]["value"] = String.Format("'{0}'", _value);
                         return;
                     }
                 }
@@ -293,7 +292,7 @@ namespace GalleFen
                     String ParamType = foundRows[0]["Type"].ToString();
                     if (ParamType == "s" || ParamType == "S")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue);
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue);
                         return;
                     }
                     else if (ParamType == "n" || ParamType == "N")
@@ -303,17 +302,17 @@ namespace GalleFen
                     }
                     else if (ParamType == "d" || ParamType == "D")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue.ToString("yyyy-MM-dd"));
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue.ToString("yyyy-MM-dd"));
                         return;
                     }
                     else if (ParamType == "t" || ParamType == "T")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue.ToString("yyyy-MM-dd HH:mm:ss"));
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue.ToString("yyyy-MM-dd HH:mm:ss"));
                         return;
                     }
                     else
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue);
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue);
                         return;
                     }
                 }
@@ -343,7 +342,7 @@ namespace GalleFen
                     String ParamType = foundRows[0]["Type"].ToString();
                     if (ParamType == "s" || ParamType == "S")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue);
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue);
                         return;
                     }
                     else if (ParamType == "n" || ParamType == "N")
@@ -353,17 +352,17 @@ namespace GalleFen
                     }
                     else if (ParamType == "d" || ParamType == "D")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue.ToString("yyyy-MM-dd"));
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue.ToString("yyyy-MM-dd"));
                         return;
                     }
                     else if (ParamType == "t" || ParamType == "T")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue.ToString("yyyy-MM-dd HH:mm:ss"));
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue.ToString("yyyy-MM-dd HH:mm:ss"));
                         return;
                     }
                     else
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue);
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue);
                         return;
                     }
                 }
@@ -393,7 +392,7 @@ namespace GalleFen
                     String ParamType = foundRows[0]["Type"].ToString();
                     if (ParamType == "s" || ParamType == "S")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue);
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue);
                         return;
                     }
                     else if (ParamType == "n" || ParamType == "N")
@@ -403,17 +402,17 @@ namespace GalleFen
                     }
                     else if (ParamType == "d" || ParamType == "D")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue.ToString("yyyy-MM-dd"));
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue.ToString("yyyy-MM-dd"));
                         return;
                     }
                     else if (ParamType == "t" || ParamType == "T")
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue.ToString("yyyy-MM-dd HH:mm:ss"));
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue.ToString("yyyy-MM-dd HH:mm:ss"));
                         return;
                     }
                     else
                     {
-                        foundRows[0]["value"] = (String)String.Format("" + (char)39 + "{0}" + (char)39 + "", ParamValue);
+                        foundRows[0]["value"] = String.Format("'{0}'", ParamValue);
                         return;
                     }
                 }
