@@ -7,7 +7,7 @@ Public Class FormDestruction
         KeyChecker = objKc
         InitializeComponent()
     End Sub
-    Private Sub FormDestruction_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub FormDestruction_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         txtRegID.Text = KeyChecker.RegistrationID
         txtDestroycode.Text = String.Empty
         txtDestroyTime.Text = String.Empty

@@ -1,7 +1,7 @@
 Imports System.IO
 Public Class FormRequest
     Dim cls As New CheckLicense
-    Dim obj As New MyLibrary
+    Dim objLibrary As New MyLibrary
     Dim cnnServer As New SqlClient.SqlConnection
     Public Sub New(ByVal iPro As Integer)
 
@@ -14,7 +14,7 @@ Public Class FormRequest
 
     Private Sub btnGenFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenFile.Click
 
-        If obj.IsAllFillUp(Me) = False Then
+        If objLibrary.IsAllFillUp(Me) = False Then
             CompanyName.Focus()
             Exit Sub
         End If
@@ -29,27 +29,27 @@ Public Class FormRequest
         If Not Directory.Exists("C:\LMS\Request") Then
             Directory.CreateDirectory("C:\LMS\Request")
         End If
-        Dim sFile As Object
+        Dim sFile As String
         sFile = "C:\LMS\Request\" + SerialNumber.Text + "_" + DealerCompany.Text + ".txt"
-        obj.WriteToTextfile(CStr(sFile), "Registration ID : " + cls._keyCheck.RegistrationID, False)
-        obj.WriteToTextfile(CStr(sFile), "Company Name : " + CompanyName.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "ROC No : " + RocNumber.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Address 1 : " + Address1.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Address 2 : " + Address2.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Address 3 : " + Address3.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Address 4 : " + Address4.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Telephone : " + Telephone.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Fax : " + Fax.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Email : " + Email.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Website : " + Website.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Contact : " + Contact.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Business Nature : " + BusinessNature.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Serial No : " + SerialNumber.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Dealer Company : " + DealerCompany.Text, True)
-        obj.WriteToTextfile(CStr(sFile), "Dealer Contact : " + DealerContact.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Registration ID : " + cls._keyCheck.RegistrationID, False)
+        objLibrary.WriteToTextfile(sFile, "Company Name : " + CompanyName.Text, True)
+        objLibrary.WriteToTextfile(sFile, "ROC No : " + RocNumber.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Address 1 : " + Address1.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Address 2 : " + Address2.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Address 3 : " + Address3.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Address 4 : " + Address4.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Telephone : " + Telephone.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Fax : " + Fax.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Email : " + Email.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Website : " + Website.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Contact : " + Contact.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Business Nature : " + BusinessNature.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Serial No : " + SerialNumber.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Dealer Company : " + DealerCompany.Text, True)
+        objLibrary.WriteToTextfile(sFile, "Dealer Contact : " + DealerContact.Text, True)
         cls._keyCheck.RegIDFormat = KeyCheck.TRegIDFormat.fmtExtraLarge
         cls._keyCheck.InitLicKey()
-        obj.WriteToTextfile(CStr(sFile), "Hard Lock ID : " + cls._keyCheck.RegistrationID, True)
+        objLibrary.WriteToTextfile(sFile, "Hard Lock ID : " + cls._keyCheck.RegistrationID, True)
         cls._keyCheck.RegIDFormat = KeyCheck.TRegIDFormat.fmtDefault
         cls._keyCheck.InitLicKey()
     End Sub
@@ -71,7 +71,7 @@ Public Class FormRequest
 
     Private Sub btnActivate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActivate.Click
 
-        If obj.IsAllFillUp(Me) = False Then
+        If objLibrary.IsAllFillUp(Me) = False Then
             CompanyName.Focus()
             Exit Sub
         End If

@@ -106,7 +106,7 @@ Public Class MyLibrary
             'Convert the result from memory stream to string
             msg = Convert.ToBase64String(ms.ToArray)
         Catch ex As Exception
-            'Return Nothing: the error message is no result
+            'Return Nothing
             msg = Nothing
         End Try
 
@@ -148,7 +148,7 @@ Public Class MyLibrary
             'Convert the result from memory stream to string
             msg = enc.GetString(ms.ToArray)
         Catch ex As Exception
-            'Return Nothing: the error message is no result
+            'Return Nothing
             msg = Nothing
         End Try
 
