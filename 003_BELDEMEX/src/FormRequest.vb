@@ -80,7 +80,7 @@ Public Class FormRequest
             Try
 
             Catch exp As Exception
-                MsgBox(exp.Message.ToString, MsgBoxStyle.Critical, "Online Activation")
+                MsgBox(exp.Message, MsgBoxStyle.Critical, "Online Activation")
             End Try
 
         End If

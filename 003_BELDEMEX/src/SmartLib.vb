@@ -368,15 +368,15 @@ Public Class SmartLib
     Public Function IsAllFillUp(ByVal Page As Control) As Boolean
         For Each ctr As Control In Page.Controls
             If TypeOf (ctr) Is TextBox Or TypeOf (ctr) Is ComboBox Then
-                If CType(ctr, Control).Text = "" Then
+                If ctr.Text = "" Then
                     MsgBox("Please Fill Up All the Compulsory Field.", MsgBoxStyle.OkOnly, "Fill Up Data")
                     Return False
                 End If
             ElseIf TypeOf (ctr) Is GroupBox Then
-                For Each child As Control In CType(ctr, GroupBox).Controls
+                For Each child As Control In ctr.Controls
                     If TypeOf (child) Is TextBox Or TypeOf (child) Is ComboBox Then
                         If child.Tag <> Nothing Then
-                            If CType(child, Control).Text = "" And child.Tag.ToString = "-1" Then
+                            If child.Text = "" And child.Tag.ToString = "-1" Then
                                 MsgBox("Please Fill Up All the Compulsory Field.", MsgBoxStyle.OkOnly, "Fill Up Data")
                                 Return False
                             End If
