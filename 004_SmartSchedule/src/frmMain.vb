@@ -38,8 +38,8 @@ Public Class frmMain
 
         ' The stored user name and password carry an 8-character prefix that is dropped here. A
         ' stored value shorter than 8 characters makes Substring throw.
-        sLastUserName = sLastUserName.Substring(8, sLastUserName.ToString.Length - 8)
-        sLastPwd = sLastPwd.Substring(8, sLastPwd.ToString.Length - 8)
+        sLastUserName = sLastUserName.Substring(8, sLastUserName.Length - 8)
+        sLastPwd = sLastPwd.Substring(8, sLastPwd.Length - 8)
 
 
         ' Only the exact value "TrustedY" selects Windows authentication. Any other value uses the
@@ -190,7 +190,7 @@ Public Class frmMain
         mth = DatePart("m", Today).ToString
         yr = DatePart("yyyy", Today).ToString
 
-        MessageBox.Show(dt & mth & yr.ToString)
+        MessageBox.Show(dt & mth & yr)
     End Sub
 
     Private Sub TimerAuto_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerAuto.Tick
@@ -260,7 +260,7 @@ Public Class frmMain
         Try
             For i = 0 To ScheduleTimeBindingSource.Count - 1
                 IsRunTask = "Y"
-                oDataRow = CType(CType(ScheduleTimeBindingSource.Item(i), DataRowView).Row, DataRow)
+                oDataRow = CType(ScheduleTimeBindingSource.Item(i), DataRowView).Row
                 ' The first two characters of FixTime are the hour, so "09:00" gives 9. FixTime must
                 ' start with two digits.
                 sScHour = Strings.Left(oDataRow.Item("FixTime").ToString(), 2)
@@ -370,7 +370,7 @@ Public Class frmMain
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim oDataRow As DataRow
         If ScheduleTimeBindingSource.Count > 0 Then
-            oDataRow = CType(CType(ScheduleTimeBindingSource.Current, DataRowView).Row, DataRow)
+            oDataRow = CType(ScheduleTimeBindingSource.Current, DataRowView).Row
             ExecuteJobCodeStmt("Delete From [Master].[dbo].[Scheduletime] Where JobCode=@JobCode", oDataRow.Item("JobCode").ToString)
             RefreshScheduleList()
         End If
@@ -467,7 +467,7 @@ Public Class frmMain
                     iFound = "N"
                     For Each row In ds.Tables("tbField").Rows
                         ' Names are matched with a case-sensitive string comparison.
-                        If row.Item("name").ToString = sFieldDetail(j)(0).ToString Then
+                        If row.Item("name").ToString = sFieldDetail(j)(0) Then
                             iFound = "Y"
                         End If
                     Next
@@ -475,7 +475,7 @@ Public Class frmMain
                     If iFound = "N" Then
                         ' Each missing column adds its own ALTER TABLE, and all of them run as one
                         ' batch.
-                        sAlterDBTable = sAlterDBTable & " " & "Alter Table ScheduleTime Add " & sFieldDetail(j)(0).ToString & " " & sFieldDetail(j)(1).ToString
+                        sAlterDBTable = sAlterDBTable & " " & "Alter Table ScheduleTime Add " & sFieldDetail(j)(0) & " " & sFieldDetail(j)(1)
 
                     End If
                 Next
@@ -510,7 +510,7 @@ Public Class frmMain
 
         If ScheduleTimeBindingSource.Count > 0 Then
             Try
-                oDataRow = CType(CType(ScheduleTimeBindingSource.Current, DataRowView).Row, DataRow)
+                oDataRow = CType(ScheduleTimeBindingSource.Current, DataRowView).Row
                 lstLog.Items.Add("[" & Date.Now.ToString & "] Execute " & oDataRow.Item("JobDesc").ToString & " for Database " & oDataRow.Item("DBName").ToString)
                 ExecuteSQLStmt(oDataRow.Item("JobFunction").ToString)
                 ' Here the zip runs before LastRunDate is stamped, the reverse of the scheduled
@@ -524,7 +524,7 @@ Public Class frmMain
                 ExecuteJobCodeStmt("Update [Master].[dbo].[ScheduleTime] Set LastRunDate=GetDate() Where JobCode=@JobCode", oDataRow.Item("JobCode").ToString)
                 lstLog.Items.Add("[" & Date.Now.ToString & "] Complete Task.")
             Catch ex As SqlException
-                lstLog.Items.Add("[" & Date.Now.ToString & "] Error Running Task. " & ex.Message.ToString)
+                lstLog.Items.Add("[" & Date.Now.ToString & "] Error Running Task. " & ex.Message)
 
             End Try
         End If
@@ -557,7 +557,7 @@ Public Class frmMain
                 lstLog.Items.Add("[" & Date.Now.ToString & "] Delete Backup File " & sBakFile)
             End If
         Catch ex As Exception
-            lstLog.Items.Add("[" & Date.Now.ToString & "] Error Zip Backup File. " & ex.Message.ToString)
+            lstLog.Items.Add("[" & Date.Now.ToString & "] Error Zip Backup File. " & ex.Message)
         End Try
 
     End Sub
@@ -584,7 +584,7 @@ Public Class frmMain
             myProcess.Close()
             executeEXE = True
         Catch ex As Exception
-            lstLog.Items.Add("[" & Date.Now.ToString & "] Error Zip Backup File. " & ex.Message.ToString)
+            lstLog.Items.Add("[" & Date.Now.ToString & "] Error Zip Backup File. " & ex.Message)
         End Try
 
         Return executeEXE
@@ -601,7 +601,7 @@ Public Class frmMain
         Try
             ' Any failure to start the updater shows its message in an error box instead of
             ' throwing.
-            System.Diagnostics.Process.Start("C:\EldeNix\SmartUpdater\SmartUpdater.exe", SmartUpdaterInfo.Instance().getProgramCommand())
+            System.Diagnostics.Process.Start(SmartUpdaterInfo.SmartUpdaterPath, SmartUpdaterInfo.Instance().getProgramCommand())
         Catch ex As Exception
             MessageBox.Show(ex.Message, "SmartUpdater.exe Not Found", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
